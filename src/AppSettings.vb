@@ -1,0 +1,104 @@
+Option Explicit On
+Option Strict On
+
+Imports System.Configuration
+
+''' <summary>The AppSettings class presents an interface to methods used to manage the 
+''' various preferences available in the application.</summary>
+<SettingsGroupName("ApplicationSettings")> _
+Public NotInheritable Class AppSettings
+	Inherits ApplicationSettingsBase
+	Implements ISettingsStore
+
+	''' <summary>
+	''' UserScopedSetting keeps a separate value for each Windows user; the default string must
+	''' parse as the property type.
+	''' </summary>
+	<UserScopedSetting()> _
+	<DefaultSettingValue("30")> _
+	Public Property ScoreUpdateDelay() As Integer
+		Get
+			' The indexer returns Object, so Option Strict On requires an explicit CInt.
+			Return CInt(Me(ProtocolConstants.wn))
+		End Get
+		Set(ByVal value As Integer)
+			Me(ProtocolConstants.wp) = value
+		End Set
+	End Property
+
+	<UserScopedSetting()> _
+	<DefaultSettingValue("True")> _
+	Public Property UpgradeSettings() As Boolean
+		Get
+			Return CBool(Me(ProtocolConstants.wr))
+		End Get
+		Set(ByVal value As Boolean)
+			Me(ProtocolConstants.wt) = value
+		End Set
+	End Property
+
+	<DefaultSettingValue("True")> _
+	<UserScopedSetting()> _
+	Public Property DisplayTrayIcon() As Boolean
+		Get
+			Return CBool(Me(ProtocolConstants.wv))
+		End Get
+		Set(ByVal value As Boolean)
+			Me(ProtocolConstants.wx) = value
+		End Set
+	End Property
+
+	<UserScopedSetting()> _
+	<DefaultSettingValue("True")> _
+	Public Property MinimiseToSysTray() As Boolean
+		Get
+			Return CBool(Me(ProtocolConstants.wz))
+		End Get
+		Set(ByVal value As Boolean)
+			Me(ProtocolConstants.xb) = value
+		End Set
+	End Property
+
+	<UserScopedSetting()> _
+	<DefaultSettingValue("1")> _
+	Public Property BallonScoreDisplayPrefs() As SettingsDefaults.BallonScoreDisplay
+		Get
+			' CType to the enum accepts any integer, so an out-of-range stored value passes
+			' through unchanged.
+			Return CType(Me(ProtocolConstants.xd), SettingsDefaults.BallonScoreDisplay)
+		End Get
+		Set(ByVal value As SettingsDefaults.BallonScoreDisplay)
+			Me(ProtocolConstants.xf) = value
+		End Set
+	End Property
+
+	<DefaultSettingValue("False")> _
+	<UserScopedSetting()> _
+	Public Property AlwaysOnTop() As Boolean
+		Get
+			Return CBool(Me(ProtocolConstants.xh))
+		End Get
+		Set(ByVal value As Boolean)
+			Me(ProtocolConstants.xj) = value
+		End Set
+	End Property
+
+	<DefaultSettingValue("")> _
+	<UserScopedSetting()> _
+	Public Property MainWindowBounds() As Rectangle
+		Get
+			Return CType(Me(ProtocolConstants.xl), Rectangle)
+		End Get
+		Set(ByVal value As Rectangle)
+			Me(ProtocolConstants.xn) = value
+		End Set
+	End Property
+
+	''' <summary>Commits the current state of the properties to the data backing.</summary>
+	Public Shadows Sub save() Implements ISettingsStore.save
+		' VB names are case-insensitive, so save hides the base Save, and MyBase is needed to
+		' avoid calling itself. Setter changes reach disk only through this call.
+		MyBase.Save()
+	End Sub
+
+End Class

@@ -1,0 +1,22 @@
+Option Explicit On
+Option Strict On
+
+''' <summary>Holds the state of an error that occurred in the program.</summary>
+Public Class ProgramErrorState
+
+	Private _message As String
+	Private _details As String
+	Private _errorCode As Integer
+	Private _severity As Integer
+
+	''' <summary>Enumeration determining what the application should do if a critical error
+	''' occurs.</summary>
+	Public Enum ErrorAction As Integer
+		''' <summary>
+		''' The brackets are needed because Continue is a Visual Basic keyword.
+		''' </summary>
+		[CONTINUE] = 0
+		HALT_PROGRAM = 1
+	End Enum
+
+End Class

@@ -1,0 +1,10 @@
+<Serializable()> _
+Public Class ScoreCache
+	Inherits KeyedCache
+
+	''' <summary>
+	''' Shared, so one file name serves every ScoreCache instance.
+	''' </summary>
+	Public Shared ReadOnly CacheFileName As String
+
+End Class

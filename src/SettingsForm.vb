@@ -1,0 +1,5 @@
+Partial Public Class SettingsForm
+
+	Private _mainForm As MainForm
+
+End Class
