@@ -1,3 +1,11 @@
 Partial Public Class AboutForm
 
+	Private Sub AboutForm_Load()
+		Dim info As New ApplicationServices.AssemblyInfo(GetType(AboutForm).Assembly)
+		Text = "About " & info.Title
+		lblTitle.Text = info.Title
+		lblVersion.Text = "Version " & info.Version.ToString()
+		lblDescription.Text = info.Description
+	End Sub
+
 End Class

@@ -94,6 +94,17 @@ Public NotInheritable Class AppSettings
 		End Set
 	End Property
 
+	<UserScopedSetting()> _
+	<DefaultSettingValue("")> _
+	Public Property Gamertag() As String
+		Get
+			Return CStr(Me(ProtocolConstants.GamertagKey))
+		End Get
+		Set(ByVal value As String)
+			Me(ProtocolConstants.GamertagKey) = value
+		End Set
+	End Property
+
 	''' <summary>Commits the current state of the properties to the data backing.</summary>
 	Public Shadows Sub save() Implements ISettingsStore.save
 		' VB names are case-insensitive, so save hides the base Save, and MyBase is needed to

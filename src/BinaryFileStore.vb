@@ -23,7 +23,7 @@ Partial Public Class BinaryFileStore
 
 	''' <summary>Used to serialise an object before writing it to a file, and to reconstruct the
 	''' object when reading from a file.</summary>
-	Private Shared serialiser As IFormatter
+	Private Shared serialiser As IFormatter = New Formatters.Binary.BinaryFormatter()
 
 #End Region
 
@@ -40,6 +40,15 @@ Partial Public Class BinaryFileStore
 #End Region
 
 #Region "Methods"
+
+	Public Sub New(ByVal baseFileDirectory As String)
+		_baseFileDirectory = baseFileDirectory
+		_resolvedCompressedSerialization = _compressedSerialization
+	End Sub
+
+	Private Function ala() As String
+		Return _baseFileDirectory
+	End Function
 
 	''' <summary>This method implements the WriteObject method defined within the
 	''' IFileStore interface, being writes a object into a nominated file.</summary>		

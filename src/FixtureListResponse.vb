@@ -12,4 +12,16 @@ Public Class FixtureListResponse
 	''' </summary>
 	Private _matchWeekGamesElement As XmlElement
 
+	Private _fixtures As FixtureList
+
+	Public Sub New(ByVal responseXml As String)
+		MyBase.New(responseXml)
+		_matchWeekGamesElement = GetPayload(ProtocolConstants.FixturesElement)
+		_fixtures = FixtureList.FromElement(_matchWeekGamesElement)
+	End Sub
+
+	Public Function GetFixtures() As FixtureList
+		Return _fixtures
+	End Function
+
 End Class

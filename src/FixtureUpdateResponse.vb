@@ -18,4 +18,24 @@ Public Class FixtureUpdateResponse
 	''' </summary>
 	Private _matchWeek As FixtureList
 
+	Public Sub New(ByVal responseXml As String)
+		MyBase.New(responseXml)
+		_matchWeekElement = GetPayload(ProtocolConstants.MatchElement)
+		If _matchWeekElement IsNot Nothing Then
+			_matchWeekNumber = XmlConvert.ToInt32(_matchWeekElement.GetAttribute(ProtocolConstants.WeekElement))
+		End If
+		_matchWeek = FixtureList.FromElement(_matchWeekElement)
+		_hasAlteredGames = _matchWeek.Count > 0
+	End Sub
+
+	Public ReadOnly Property HasAlteredGames() As Boolean
+		Get
+			Return _hasAlteredGames
+		End Get
+	End Property
+
+	Public Function GetMatchWeek() As FixtureList
+		Return _matchWeek
+	End Function
+
 End Class

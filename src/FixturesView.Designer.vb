@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class FixturesView
 	Inherits System.Windows.Forms.UserControl
 
@@ -14,4 +15,59 @@ Partial Class FixturesView
 	Private bgwUpdate As System.ComponentModel.BackgroundWorker
 	Private pnlMessage As System.Windows.Forms.Panel
 	Private lblMessage As System.Windows.Forms.Label
+
+	Private Sub InitializeComponent()
+		pnlFixtures = New Panel()
+		lvwFixtures = New ListView()
+		colHome = New ColumnHeader()
+		colHomeScore = New ColumnHeader()
+		colAwayScore = New ColumnHeader()
+		colAway = New ColumnHeader()
+		colDate = New ColumnHeader()
+		colStatus = New ColumnHeader()
+		lblNoFixtures = New Label()
+		pnlMessage = New Panel()
+		lblMessage = New Label()
+		bgwUpdate = New ComponentModel.BackgroundWorker()
+		SuspendLayout()
+		lvwFixtures.Columns.AddRange(New ColumnHeader() {colHome, colHomeScore, colAwayScore, colAway, colDate, colStatus})
+		lvwFixtures.Dock = DockStyle.Fill
+		lvwFixtures.FullRowSelect = True
+		lvwFixtures.View = View.Details
+		colHome.Text = "Home"
+		colHome.Width = 170
+		colHomeScore.TextAlign = HorizontalAlignment.Center
+		colHomeScore.Width = 45
+		colAwayScore.TextAlign = HorizontalAlignment.Center
+		colAwayScore.Width = 45
+		colAway.Text = "Away"
+		colAway.Width = 170
+		colDate.Text = "Date"
+		colDate.Width = 90
+		colStatus.Text = "Status"
+		colStatus.Width = 70
+		lblNoFixtures.AutoSize = True
+		lblNoFixtures.BackColor = SystemColors.Window
+		lblNoFixtures.Location = New Point(20, 40)
+		lblNoFixtures.Text = "There are no games in this match week."
+		lblNoFixtures.Visible = False
+		pnlFixtures.Controls.Add(lblNoFixtures)
+		pnlFixtures.Controls.Add(lvwFixtures)
+		pnlFixtures.Dock = DockStyle.Fill
+		pnlMessage.BackColor = SystemColors.Info
+		pnlMessage.Controls.Add(lblMessage)
+		pnlMessage.Dock = DockStyle.Top
+		pnlMessage.Height = 28
+		pnlMessage.Visible = False
+		lblMessage.Dock = DockStyle.Fill
+		lblMessage.ForeColor = SystemColors.InfoText
+		lblMessage.TextAlign = ContentAlignment.MiddleLeft
+		Controls.Add(pnlFixtures)
+		Controls.Add(pnlMessage)
+		Size = New Size(640, 380)
+		AddHandler bgwUpdate.DoWork, AddressOf bgwUpdate_DoWork
+		AddHandler bgwUpdate.RunWorkerCompleted, AddressOf bgwUpdate_RunWorkerCompleted
+		ResumeLayout(False)
+	End Sub
+
 End Class

@@ -8,11 +8,23 @@ Partial Public Class FixturesXml
 	Inherits XmlBuilder
 
 
-	Private Shared ReadOnly GUF_ELEMENT_GROUP_FIXTURES As String
+	Private Shared ReadOnly GUF_ELEMENT_GROUP_FIXTURES As String = ProtocolConstants.FixturesElement
 
 	''' <summary>
 	''' Public field that stays Nothing until a caller fills it.
 	''' </summary>
 	Public ScoreValues As Integer()
+
+	Public Overrides Function GetRootName() As String
+		Return GUF_ELEMENT_GROUP_FIXTURES
+	End Function
+
+	Protected Overrides Sub WriteBody(ByVal writer As XmlWriter)
+		WriteValues(writer, ProtocolConstants.WeekElement, ScoreValues)
+	End Sub
+
+	Public Overrides Function ParseResponse(ByVal responseXml As String) As StatusResponse
+		Return New FixtureListResponse(responseXml)
+	End Function
 
 End Class

@@ -1,7 +1,7 @@
 Public Class GameState
 	Inherits ScoredEntity
 
-	Private Shared _games As KeyedCache
+	Private Shared _games As New KeyedCache()
 	Private _homeScore As Integer
 	Private _awayScore As Integer
 	Private _period As Integer
@@ -21,5 +21,82 @@ Public Class GameState
 		PeriodChanged = 2
 		StatusChanged = 4
 	End Enum
+
+	Private Sub New(ByVal id As Integer)
+		MyBase.New(id, CStr(id))
+	End Sub
+
+	Public Shared Function FromElement(ByVal element As XmlElement) As GameState
+		Dim id As Integer = ReadNumber(element, ProtocolConstants.IdAttribute)
+		Dim game As GameState = _games(CStr(id))
+		Dim homeScore As Integer = ReadNumber(element, ProtocolConstants.HomeScoreAttribute)
+		Dim awayScore As Integer = ReadNumber(element, ProtocolConstants.AwayScoreAttribute)
+		Dim period As Integer = ReadNumber(element, ProtocolConstants.PeriodAttribute)
+		Dim status As Integer = ReadNumber(element, ProtocolConstants.StatusAttribute)
+		Dim changes As GameChanges = GameChanges.NoChange
+		If game Is Nothing Then
+			game = New GameState(id)
+			_games.Add(game)
+		Else
+			If homeScore <> game._homeScore OrElse awayScore <> game._awayScore Then
+				changes = changes Or GameChanges.ScoreChanged
+			End If
+			If period <> game._period Then
+				changes = changes Or GameChanges.PeriodChanged
+			End If
+			If status <> game._status Then
+				changes = changes Or GameChanges.StatusChanged
+			End If
+		End If
+		game._homeScore = homeScore
+		game._awayScore = awayScore
+		game._period = period
+		game._status = status
+		game._minutes = ReadNumber(element, ProtocolConstants.MinutesAttribute)
+		game._isActive = status = ProtocolConstants.GameInPlay OrElse status = ProtocolConstants.GameHalfTime
+		game._isFinished = status = ProtocolConstants.GameFullTime
+		game._changes = changes
+		Return game
+	End Function
+
+	Public Shared Function GetGames(ByVal activeOnly As Boolean) As ScoreCache
+		Dim games As New ScoreCache()
+		For Each game As GameState In _games
+			If game._isActive OrElse Not activeOnly Then
+				games.Add(game)
+			End If
+		Next
+		Return games
+	End Function
+
+	Public ReadOnly Property HomeScore() As Integer
+		Get
+			Return _homeScore
+		End Get
+	End Property
+
+	Public ReadOnly Property AwayScore() As Integer
+		Get
+			Return _awayScore
+		End Get
+	End Property
+
+	Public ReadOnly Property Status() As Integer
+		Get
+			Return _status
+		End Get
+	End Property
+
+	Public ReadOnly Property Minutes() As Integer
+		Get
+			Return _minutes
+		End Get
+	End Property
+
+	Public ReadOnly Property Changes() As GameChanges
+		Get
+			Return _changes
+		End Get
+	End Property
 
 End Class

@@ -8,7 +8,34 @@ Option Strict On
 <Serializable()> _
 Public Class KeyedCache
 	Inherits SerializableBase
+	Implements IEnumerable
 
-	Private _scores As java.util.Hashtable
+	Private _scores As New java.util.Hashtable()
+
+
+	Public Sub Add(ByVal item As SerializableBase)
+		_scores.put(item.Key, item)
+	End Sub
+
+	Default Public ReadOnly Property Item(ByVal key As String) As SerializableBase
+		Get
+			Return DirectCast(_scores.get(key), SerializableBase)
+		End Get
+	End Property
+
+	Public ReadOnly Property Count() As Integer
+		Get
+			Return _scores.size()
+		End Get
+	End Property
+
+	Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
+		Dim items As New List(Of Object)()
+		Dim elements As java.util.Enumeration = _scores.elements()
+		While elements.hasMoreElements()
+			items.Add(elements.nextElement())
+		End While
+		Return items.GetEnumerator()
+	End Function
 
 End Class

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class MainForm
 	Inherits System.Windows.Forms.Form
 
@@ -31,4 +32,87 @@ Partial Class MainForm
 	Private btnTable As System.Windows.Forms.Button
 	Private mnuTable As System.Windows.Forms.ToolStripMenuItem
 	Private mnuResults As System.Windows.Forms.ToolStripMenuItem
+
+	Private Sub InitializeComponent()
+		Me.components = New ComponentModel.Container()
+		mnuRefresh = New ToolStripMenuItem("&Refresh", Nothing, AddressOf RefreshNow)
+		mnuSeparator = New ToolStripSeparator()
+		mnuExit = New ToolStripMenuItem("E&xit", Nothing, AddressOf ExitProgram)
+		mnuFile = New ToolStripMenuItem("&File", Nothing, mnuRefresh, mnuSeparator, mnuExit)
+		mnuFixtures = New ToolStripMenuItem("&Fixtures", Nothing, AddressOf ShowFixtures)
+		mnuScores = New ToolStripMenuItem("&Scores", Nothing, AddressOf ShowScoresPage)
+		mnuTable = New ToolStripMenuItem("&Table", Nothing, AddressOf ShowTable)
+		mnuResults = New ToolStripMenuItem("&Results", Nothing, AddressOf ShowResults)
+		mnuAlwaysOnTop = New ToolStripMenuItem("&Always on top")
+		mnuView = New ToolStripMenuItem("&View", Nothing, mnuFixtures, mnuScores, mnuTable, mnuResults, mnuAlwaysOnTop)
+		mnuSettings = New ToolStripMenuItem("&Settings...", Nothing, AddressOf mnuSettings_Click)
+		mnuTools = New ToolStripMenuItem("&Tools", Nothing, mnuSettings)
+		mnuAbout = New ToolStripMenuItem("&About...", Nothing, AddressOf mnuAbout_Click)
+		mnuHelp = New ToolStripMenuItem("&Help", Nothing, mnuAbout)
+		mnuMain = New MenuStrip()
+		picLogo = New PictureBox()
+		btnFixtures = New Button()
+		btnScores = New Button()
+		btnTable = New Button()
+		btnRefresh = New Button()
+		fixturesView = New FixturesView()
+		liveScorePanel = New LiveScorePanel()
+		lblStatus = New ToolStripStatusLabel()
+		stsMain = New StatusStrip()
+		tmrUpdate = New Timer(Me.components)
+		cmsRestore = New ToolStripMenuItem("&Restore", Nothing, AddressOf RestoreWindow)
+		cmsExit = New ToolStripMenuItem("E&xit", Nothing, AddressOf ExitProgram)
+		cmsTray = New ContextMenuStrip(Me.components)
+		nicTray = New NotifyIcon(Me.components)
+		SuspendLayout()
+		mnuMain.Items.AddRange(New ToolStripItem() {mnuFile, mnuView, mnuTools, mnuHelp})
+		mnuRefresh.ShortcutKeys = Keys.F5
+		mnuAlwaysOnTop.CheckOnClick = True
+		' picLogo is a blank placeholder
+		picLogo.BorderStyle = BorderStyle.FixedSingle
+		picLogo.Location = New Point(8, 30)
+		picLogo.Size = New Size(40, 40)
+		btnFixtures.Location = New Point(60, 38)
+		btnFixtures.Text = "&Fixtures"
+		btnScores.Location = New Point(140, 38)
+		btnScores.Text = "&Scores"
+		btnTable.Location = New Point(220, 38)
+		btnTable.Text = "&Table"
+		btnRefresh.Anchor = AnchorStyles.Top Or AnchorStyles.Right
+		btnRefresh.Location = New Point(557, 38)
+		btnRefresh.Text = "&Refresh"
+		' fixturesView and liveScorePanel share the space below the buttons
+		fixturesView.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
+		fixturesView.Bounds = New Rectangle(0, 78, 640, 380)
+		liveScorePanel.Anchor = fixturesView.Anchor
+		liveScorePanel.Bounds = fixturesView.Bounds
+		liveScorePanel.Visible = False
+		stsMain.Items.Add(lblStatus)
+		lblStatus.Spring = True
+		lblStatus.TextAlign = ContentAlignment.MiddleLeft
+		cmsTray.Items.AddRange(New ToolStripItem() {cmsRestore, cmsExit})
+		nicTray.ContextMenuStrip = cmsTray
+		nicTray.Icon = SystemIcons.Application
+		nicTray.Text = "Live Scores"
+		ClientSize = New Size(640, 480)
+		Controls.AddRange(New Control() {fixturesView, liveScorePanel, btnRefresh, btnTable, btnScores, btnFixtures, picLogo, stsMain, mnuMain})
+		Icon = SystemIcons.Application
+		MainMenuStrip = mnuMain
+		MinimumSize = New Size(480, 320)
+		StartPosition = FormStartPosition.Manual
+		Text = "Live Scores"
+		AddHandler Load, AddressOf MainForm_Load
+		AddHandler FormClosing, AddressOf MainForm_FormClosing
+		AddHandler Resize, AddressOf MainForm_Resize
+		AddHandler btnRefresh.Click, AddressOf RefreshNow
+		AddHandler btnFixtures.Click, AddressOf ShowFixtures
+		AddHandler btnScores.Click, AddressOf ShowScoresPage
+		AddHandler btnTable.Click, AddressOf ShowTable
+		AddHandler mnuAlwaysOnTop.CheckedChanged, AddressOf mnuAlwaysOnTop_CheckedChanged
+		AddHandler tmrUpdate.Tick, AddressOf tmrUpdate_Tick
+		AddHandler nicTray.DoubleClick, AddressOf RestoreWindow
+		ResumeLayout(False)
+		PerformLayout()
+	End Sub
+
 End Class

@@ -4,8 +4,8 @@ Partial Public Class MainForm
 
 	Private Const LongInterval As Integer = 10
 	Private Const ShortInterval As Integer = 5
-	Private Shared ReadOnly _titleFormat As String
-	Private Shared ReadOnly _statusFormat As String
+	Private Shared ReadOnly _titleFormat As String = ProtocolConstants.TitleFormat
+	Private Shared ReadOnly _statusFormat As String = ProtocolConstants.StatusFormat
 	Private _isClosing As Boolean
 	Private _updateCount As Integer
 	Private _updateThread As Thread
@@ -22,5 +22,165 @@ Partial Public Class MainForm
 	Private Delegate Sub FixturesDelegate(ByVal newFixtures As FixtureList)
 
 	Private Delegate Sub ScoresDelegate(ByVal alteredScores As KeyedCache)
+
+	Private Sub MainForm_Load()
+		Dim settings As AppSettings = SettingsDefaults.Settings
+		If Not settings.MainWindowBounds.IsEmpty Then
+			Bounds = settings.MainWindowBounds
+		End If
+		mnuAlwaysOnTop.Checked = settings.AlwaysOnTop
+		ApplySettings()
+		Dim scores As ScoreCache = TryCast(StoreHolder.FileStore.readObject(ScoreCache.CacheFileName), ScoreCache)
+		If scores IsNot Nothing Then
+			ScoreRecord.SharedScores = scores
+		End If
+		_shutdownWait = ThreadPool.RegisterWaitForSingleObject(AppInstance.ShutdownEvent, AddressOf OnShutdown, Nothing, Timeout.Infinite, True)
+		_updateEvents = New AutoResetEvent(ScoreUpdater.UpdateEvent.APPLICATION_EXITING_INDEX) {}
+		For index As Integer = 0 To _updateEvents.Length - 1
+			_updateEvents(index) = New AutoResetEvent(False)
+		Next
+		Dim updater As New ScoreUpdater(Me, _updateEvents)
+		_updateThread = New Thread(AddressOf updater.Run)
+		_updateThread.IsBackground = True
+		_updateThread.Start()
+		ShowFixtures()
+	End Sub
+
+	Friend Sub ApplySettings()
+		tmrUpdate.Interval = SettingsDefaults.Settings.ScoreUpdateDelay * 1000
+		tmrUpdate.Start()
+		nicTray.Visible = SettingsDefaults.Settings.DisplayTrayIcon OrElse Not Visible
+	End Sub
+
+	Private Sub ShowView(ByVal item As ToolStripMenuItem, ByVal showScoresPage As Boolean)
+		Text = String.Format(_titleFormat, Application.ProductName, item.Text.Replace("&", String.Empty))
+		liveScorePanel.Visible = showScoresPage
+		fixturesView.Visible = Not showScoresPage
+	End Sub
+
+	Private Sub ShowFixtures()
+		ShowView(mnuFixtures, False)
+		fixturesView.ShowFixtures()
+	End Sub
+
+	Private Sub ShowResults()
+		ShowView(mnuResults, False)
+		fixturesView.ShowResults()
+	End Sub
+
+	Private Sub ShowTable()
+		ShowView(mnuTable, False)
+		fixturesView.ShowTable()
+	End Sub
+
+	Private Sub ShowScoresPage()
+		ShowView(mnuScores, True)
+		liveScorePanel.ShowScores()
+	End Sub
+
+	Private Sub tmrUpdate_Tick()
+		_updateEvents(ScoreUpdater.UpdateEvent.UPDATE_ACTIVE_GAME_SCORES_EVENT_INDEX).Set()
+		_updateEvents(ScoreUpdater.UpdateEvent.UPDATE_GAMES_EVENT_INDEX).Set()
+	End Sub
+
+	Private Sub RefreshNow()
+		_updateEvents(ScoreUpdater.UpdateEvent.UPDATE_ALL_SCORES_EVENT_INDEX).Set()
+		_updateEvents(ScoreUpdater.UpdateEvent.UPDATE_FIXTURES_EVENT_INDEX).Set()
+	End Sub
+
+	Friend Sub ShowStatus(ByVal message As String)
+		If InvokeRequired Then
+			Invoke(New StatusDelegate(AddressOf ShowStatus), message)
+		Else
+			lblStatus.Text = If(message, String.Format(_statusFormat, DateTime.Now))
+		End If
+	End Sub
+
+	Friend Sub ShowFixtures(ByVal newFixtures As FixtureList)
+		If InvokeRequired Then
+			Invoke(New FixturesDelegate(AddressOf ShowFixtures), newFixtures)
+		Else
+			fixturesView.UpdateFixtures(newFixtures)
+		End If
+	End Sub
+
+	Friend Sub ShowScores(ByVal alteredScores As KeyedCache)
+		If InvokeRequired Then
+			Invoke(New ScoresDelegate(AddressOf ShowScores), alteredScores)
+			Return
+		End If
+		fixturesView.UpdateScores(alteredScores)
+		Dim wanted As GameState.GameChanges = GameState.GameChanges.NoChange
+		Select Case SettingsDefaults.Settings.BallonScoreDisplayPrefs
+			Case SettingsDefaults.BallonScoreDisplay.DISPLAY_GOALS
+				wanted = GameState.GameChanges.ScoreChanged
+			Case SettingsDefaults.BallonScoreDisplay.DISPLAY_END_OF_PERIOD
+				wanted = GameState.GameChanges.PeriodChanged Or GameState.GameChanges.StatusChanged
+		End Select
+		Dim lines As New List(Of String)()
+		For Each game As GameState In alteredScores
+			Dim fixture As FixtureRecord = FixtureRecord.GetFixture(game.EntityId)
+			If (game.Changes And wanted) <> 0 AndAlso fixture IsNot Nothing Then
+				lines.Add(String.Format(ProtocolConstants.ScoreLineFormat, fixture.HomeTeam.TeamName, game.HomeScore, game.AwayScore, fixture.AwayTeam.TeamName))
+			End If
+		Next
+		If lines.Count > 0 Then
+			nicTray.BalloonTipTitle = Text
+			nicTray.BalloonTipText = String.Join(Environment.NewLine, lines)
+			nicTray.ShowBalloonTip(BalloonTipTimeout)
+		End If
+	End Sub
+
+	Private Sub mnuAlwaysOnTop_CheckedChanged()
+		TopMost = mnuAlwaysOnTop.Checked
+		SettingsDefaults.Settings.AlwaysOnTop = mnuAlwaysOnTop.Checked
+		SettingsDefaults.Settings.save()
+	End Sub
+
+	Private Sub mnuSettings_Click()
+		Using settingsForm As New SettingsForm(Me)
+			settingsForm.ShowDialog(Me)
+		End Using
+	End Sub
+
+	Private Sub mnuAbout_Click()
+		Using aboutForm As New AboutForm()
+			aboutForm.ShowDialog(Me)
+		End Using
+	End Sub
+
+	Private Sub MainForm_Resize()
+		If WindowState = FormWindowState.Minimized AndAlso SettingsDefaults.Settings.MinimiseToSysTray Then
+			Hide()
+			nicTray.Visible = True
+		End If
+	End Sub
+
+	Private Sub RestoreWindow()
+		Show()
+		WindowState = FormWindowState.Normal
+		Activate()
+		nicTray.Visible = SettingsDefaults.Settings.DisplayTrayIcon
+	End Sub
+
+	Private Sub ExitProgram()
+		AppInstance.ShutdownEvent.Set()
+	End Sub
+
+	Private Sub OnShutdown(ByVal state As Object, ByVal timedOut As Boolean)
+		BeginInvoke(New MethodInvoker(AddressOf Close))
+	End Sub
+
+	Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
+		_isClosing = True
+		tmrUpdate.Stop()
+		_updateEvents(ScoreUpdater.UpdateEvent.APPLICATION_EXITING_INDEX).Set()
+		_shutdownWait.Unregister(Nothing)
+		Dim settings As AppSettings = SettingsDefaults.Settings
+		settings.MainWindowBounds = If(WindowState = FormWindowState.Normal, Bounds, RestoreBounds)
+		settings.save()
+		StoreHolder.FileStore.writeObject(ScoreCache.CacheFileName, ScoreRecord.SharedScores)
+		nicTray.Visible = False
+	End Sub
 
 End Class

@@ -1,7 +1,7 @@
 Partial Public Class MatchXml
 	Inherits XmlBuilder
 
-	Private Shared ReadOnly _elementName As String
+	Private Shared ReadOnly _elementName As String = ProtocolConstants.MatchElement
 
 	''' <summary>
 	''' Compile-time constants, so callers embed these values when they compile.
@@ -13,5 +13,31 @@ Partial Public Class MatchXml
 	Public MatchName As String
 	Public MatchDate As java.util.Date
 	Public Fixtures As FixtureList
+
+	Public Overrides Function GetRootName() As String
+		Return _elementName
+	End Function
+
+	Protected Overrides Sub WriteBody(ByVal writer As XmlWriter)
+		writer.WriteAttributeString(ProtocolConstants.IdAttribute, XmlConvert.ToString(MatchId))
+		If MatchName IsNot Nothing Then
+			writer.WriteAttributeString(ProtocolConstants.NameAttribute, MatchName)
+		End If
+		If MatchDate IsNot Nothing Then
+			writer.WriteAttributeString(ProtocolConstants.DateAttribute, XmlConvert.ToString(MatchDate.getTime()))
+		End If
+		If Fixtures IsNot Nothing Then
+			For Each fixture As FixtureRecord In Fixtures
+				writer.WriteStartElement(ProtocolConstants.GameElement)
+				writer.WriteAttributeString(ProtocolConstants.IdAttribute, XmlConvert.ToString(fixture.EntityId))
+				writer.WriteAttributeString(ProtocolConstants.StatusAttribute, XmlConvert.ToString(fixture.Game.Status))
+				writer.WriteEndElement()
+			Next
+		End If
+	End Sub
+
+	Public Overrides Function ParseResponse(ByVal responseXml As String) As StatusResponse
+		Return New FixtureUpdateResponse(responseXml)
+	End Function
 
 End Class

@@ -19,4 +19,22 @@ Public Class ProgramErrorState
 		HALT_PROGRAM = 1
 	End Enum
 
+	Public Sub New(ByVal message As String, ByVal details As String, ByVal action As ErrorAction)
+		_message = message
+		_details = details
+		_severity = action
+	End Sub
+
+	Public Function GetMessage() As String
+		Return _message
+	End Function
+
+	Public Function GetTitle() As String
+		Return _details
+	End Function
+
+	Public Function GetAction() As ErrorAction
+		Return CType(_severity, ErrorAction)
+	End Function
+
 End Class

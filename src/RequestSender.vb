@@ -4,13 +4,13 @@ Imports java.util.zip
 
 Public Class RequestSender
 
-    Private Shared ReadOnly sessionToken As String
-    Private Shared ReadOnly clientId As String
+    Private Shared ReadOnly sessionToken As String = Guid.NewGuid().ToString()
+    Private Shared ReadOnly clientId As String = Guid.NewGuid().ToString()
     Private Shared ReadOnly extraSetting As String
 
-    Private Shared maxRetries As Integer
+    Private Shared maxRetries As Integer = 3
 
-    Private Shared instance As RequestSender
+    Private Shared instance As New RequestSender()
 
     Private Shared retryCount As Integer
 
@@ -18,6 +18,12 @@ Public Class RequestSender
     Private connection As HttpURLConnection
 
     Private loggedIn As Boolean
+
+    Private Sub New()
+
+        serviceUrl = New URL(ConfigurationManager.AppSettings(ProtocolConstants.ServiceUrlKey))
+
+    End Sub
 
     Public Shared Function GetInstance() As RequestSender
 

@@ -5,6 +5,6 @@ Public Class ScoreCache
 	''' <summary>
 	''' Shared, so one file name serves every ScoreCache instance.
 	''' </summary>
-	Public Shared ReadOnly CacheFileName As String
+	Public Shared ReadOnly CacheFileName As String = ProtocolConstants.CacheFileName
 
 End Class

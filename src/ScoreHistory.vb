@@ -4,10 +4,46 @@ Public Class ScoreHistory
 	''' <summary>
 	''' Shared, so every ScoreHistory instance sees the same cache.
 	''' </summary>
-	Private Shared _history As KeyedCache
+	Private Shared _history As New KeyedCache()
 	Private _teamName As String
 	Private _description As String
 	Private _score As Integer
 	Private _record As ScoreRecord
+
+	Private Sub New(ByVal record As ScoreRecord)
+		MyBase.New(record.EntityId, record.Key)
+		_record = record
+	End Sub
+
+	Public Shared Function FromElement(ByVal element As XmlElement) As ScoreHistory
+		Dim record As ScoreRecord = ScoreRecord.FromElement(element)
+		Dim history As ScoreHistory = _history(record.Key)
+		If history Is Nothing Then
+			history = New ScoreHistory(record)
+			_history.Add(history)
+		End If
+		history._teamName = record.TeamName
+		history._description = element.GetAttribute(ProtocolConstants.DescriptionAttribute)
+		history._score = ReadNumber(element, ProtocolConstants.PointsAttribute)
+		Return history
+	End Function
+
+	Public ReadOnly Property TeamName() As String
+		Get
+			Return _teamName
+		End Get
+	End Property
+
+	Public ReadOnly Property Description() As String
+		Get
+			Return _description
+		End Get
+	End Property
+
+	Public ReadOnly Property Score() As Integer
+		Get
+			Return _score
+		End Get
+	End Property
 
 End Class

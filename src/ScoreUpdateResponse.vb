@@ -10,4 +10,29 @@ Public Class ScoreUpdateResponse
 	Private _hasAlteredScores As Boolean
 	Private _scores As ScoreCache
 
+	Public Sub New(ByVal responseXml As String)
+		MyBase.New(responseXml)
+		_scores = New ScoreCache()
+		_scoresElement = GetPayload(ProtocolConstants.ScoresElement)
+		If _scoresElement IsNot Nothing Then
+			For Each element As XmlElement In _scoresElement.GetElementsByTagName(ProtocolConstants.GameElement)
+				Dim game As GameState = GameState.FromElement(element)
+				If game.Changes <> GameState.GameChanges.NoChange Then
+					_scores.Add(game)
+					_hasAlteredScores = True
+				End If
+			Next
+		End If
+	End Sub
+
+	Public ReadOnly Property HasAlteredScores() As Boolean
+		Get
+			Return _hasAlteredScores
+		End Get
+	End Property
+
+	Public Function GetScores() As ScoreCache
+		Return _scores
+	End Function
+
 End Class

@@ -7,4 +7,20 @@ Public MustInherit Class ScoredEntity
 
 	Private _entityId As Integer
 
+
+	Protected Sub New(ByVal entityId As Integer, ByVal key As String)
+		_entityId = entityId
+		Me.Key = key
+	End Sub
+
+	Public ReadOnly Property EntityId() As Integer
+		Get
+			Return _entityId
+		End Get
+	End Property
+
+	Protected Shared Function ReadNumber(ByVal element As XmlElement, ByVal name As String) As Integer
+		Return XmlConvert.ToInt32(element.GetAttribute(name))
+	End Function
+
 End Class

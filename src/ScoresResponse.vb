@@ -8,4 +8,16 @@ Public Class ScoresResponse
 
 	Private _scoresElement As XmlElement
 
+	Public Sub New(ByVal responseXml As String)
+		MyBase.New(responseXml)
+		_scoresElement = GetPayload(ProtocolConstants.SignInElement)
+	End Sub
+
+	Public Function GetGamertag() As String
+		If _scoresElement Is Nothing OrElse _scoresElement(ProtocolConstants.GamertagElement) Is Nothing Then
+			Return Nothing
+		End If
+		Return _scoresElement(ProtocolConstants.GamertagElement).InnerText
+	End Function
+
 End Class

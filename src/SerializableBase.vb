@@ -6,4 +6,14 @@ Public MustInherit Class SerializableBase
 
 	Private _key As String
 
+
+	Public Property Key() As String
+		Get
+			Return _key
+		End Get
+		Protected Set(ByVal value As String)
+			_key = value
+		End Set
+	End Property
+
 End Class

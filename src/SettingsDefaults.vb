@@ -6,7 +6,11 @@ Public Class SettingsDefaults
 	''' </summary>
 	Private Shared _settings As ISettingsStore
 
-	Private Shared ReadOnly validationMessage As String
+	Private Shared ReadOnly validationMessage As String = _
+		String.Format(ProtocolConstants.ValidationFormat, MinScoreUpdateDelay, MaxScoreUpdateDelay)
+
+	Public Const MinScoreUpdateDelay As Integer = 10
+	Public Const MaxScoreUpdateDelay As Integer = 600
 
 	'''<summary>The default delay between updates of a game's score</summary>
 	Public Const ScoreUpdateDelayDefault As String = "30"
@@ -40,5 +44,32 @@ Public Class SettingsDefaults
 		DISPLAY_END_OF_PERIOD = 1
 		DISPLAY_GOALS = 2
 	End Enum
+
+	Public Shared ReadOnly Property Settings() As AppSettings
+		Get
+			If _settings Is Nothing Then
+				_settings = New AppSettings()
+			End If
+			Return DirectCast(_settings, AppSettings)
+		End Get
+	End Property
+
+	Public Shared Function GetGamertag() As String
+		Dim gamertag As String = Settings.Gamertag
+		Return If(String.IsNullOrEmpty(gamertag), Nothing, gamertag)
+	End Function
+
+	Public Shared Sub SetGamertag(ByVal gamertag As String)
+		Settings.Gamertag = gamertag
+		_settings.save()
+	End Sub
+
+	Public Shared Function ValidateScoreUpdateDelay(ByVal text As String) As String
+		Dim seconds As Integer
+		If Integer.TryParse(text, seconds) AndAlso seconds >= MinScoreUpdateDelay AndAlso seconds <= MaxScoreUpdateDelay Then
+			Return Nothing
+		End If
+		Return validationMessage
+	End Function
 
 End Class

@@ -1,3 +1,4 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class SettingsForm
 	Inherits System.Windows.Forms.Form
 
@@ -17,4 +18,74 @@ Partial Class SettingsForm
 	Private components As System.ComponentModel.IContainer
 	Private rsxHelpProvider As System.Windows.Forms.HelpProvider
 	Private grpApplication As System.Windows.Forms.GroupBox
+
+	Private Sub InitializeComponent()
+		Me.components = New ComponentModel.Container()
+		prefsBindingSource = New BindingSource(Me.components)
+		grpApplication = New GroupBox()
+		lblScoreUpdateDelay = New Label()
+		txtScoreUpdateDelay = New TextBox()
+		lblValidScoreDelayValue = New Label()
+		chkDisplayTrayIcon = New CheckBox()
+		grpWindowOptions = New GroupBox()
+		chkMinimiseToSysTray = New CheckBox()
+		grpBalloonTipDisplay = New GroupBox()
+		optBalloonTipDisplayNone = New RadioButton()
+		optBalloonTipEndOfPeriodScores = New RadioButton()
+		optBalloonTipScoresOnly = New RadioButton()
+		btnOK = New Button()
+		btnCancel = New Button()
+		rsxHelpProvider = New HelpProvider()
+		SuspendLayout()
+		grpApplication.Controls.AddRange(New Control() {lblScoreUpdateDelay, txtScoreUpdateDelay, lblValidScoreDelayValue, chkDisplayTrayIcon})
+		grpApplication.Bounds = New Rectangle(12, 12, 340, 110)
+		grpApplication.Text = "Application"
+		lblScoreUpdateDelay.Bounds = New Rectangle(10, 25, 200, 20)
+		lblScoreUpdateDelay.Text = "Seconds between score updates:"
+		txtScoreUpdateDelay.DataBindings.Add("Text", prefsBindingSource, "ScoreUpdateDelay", False, DataSourceUpdateMode.Never)
+		txtScoreUpdateDelay.Bounds = New Rectangle(220, 22, 60, 20)
+		lblValidScoreDelayValue.ForeColor = Color.Red
+		lblValidScoreDelayValue.Bounds = New Rectangle(10, 48, 320, 30)
+		chkDisplayTrayIcon.DataBindings.Add("Checked", prefsBindingSource, "DisplayTrayIcon", False, DataSourceUpdateMode.Never)
+		chkDisplayTrayIcon.Bounds = New Rectangle(10, 80, 300, 24)
+		chkDisplayTrayIcon.Text = "Show the tray icon"
+		grpWindowOptions.Controls.Add(chkMinimiseToSysTray)
+		grpWindowOptions.Bounds = New Rectangle(12, 128, 340, 50)
+		grpWindowOptions.Text = "Window"
+		chkMinimiseToSysTray.DataBindings.Add("Checked", prefsBindingSource, "MinimiseToSysTray", False, DataSourceUpdateMode.Never)
+		chkMinimiseToSysTray.Bounds = New Rectangle(10, 18, 300, 24)
+		chkMinimiseToSysTray.Text = "Minimise to the tray"
+		grpBalloonTipDisplay.Controls.AddRange(New Control() {optBalloonTipDisplayNone, optBalloonTipEndOfPeriodScores, optBalloonTipScoresOnly})
+		grpBalloonTipDisplay.Bounds = New Rectangle(12, 184, 340, 95)
+		grpBalloonTipDisplay.Text = "Balloon tips"
+		optBalloonTipDisplayNone.Bounds = New Rectangle(10, 18, 300, 24)
+		optBalloonTipDisplayNone.Text = "None"
+		optBalloonTipEndOfPeriodScores.Bounds = New Rectangle(10, 42, 300, 24)
+		optBalloonTipEndOfPeriodScores.Text = "Scores at the end of each half"
+		optBalloonTipScoresOnly.Bounds = New Rectangle(10, 66, 300, 24)
+		optBalloonTipScoresOnly.Text = "Every goal"
+		rsxHelpProvider.SetHelpString(txtScoreUpdateDelay, "How often the scores are updated.")
+		rsxHelpProvider.SetHelpString(chkDisplayTrayIcon, "Shows the icon in the notification area.")
+		rsxHelpProvider.SetHelpString(chkMinimiseToSysTray, "Hides the minimised window in the tray.")
+		rsxHelpProvider.SetHelpString(grpBalloonTipDisplay, "Which changes a balloon tip tells of.")
+		btnOK.Location = New Point(196, 290)
+		btnOK.Text = "OK"
+		btnCancel.DialogResult = DialogResult.Cancel
+		btnCancel.Location = New Point(277, 290)
+		btnCancel.Text = "Cancel"
+		AcceptButton = btnOK
+		CancelButton = btnCancel
+		ClientSize = New Size(364, 325)
+		Controls.AddRange(New Control() {grpApplication, grpWindowOptions, grpBalloonTipDisplay, btnOK, btnCancel})
+		FormBorderStyle = FormBorderStyle.FixedDialog
+		HelpButton = True
+		MaximizeBox = False
+		MinimizeBox = False
+		ShowInTaskbar = False
+		StartPosition = FormStartPosition.CenterParent
+		Text = "Settings"
+		AddHandler btnOK.Click, AddressOf btnOK_Click
+		ResumeLayout(False)
+	End Sub
+
 End Class

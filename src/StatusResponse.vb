@@ -18,4 +18,27 @@ Public Class StatusResponse
 		Return _responseStatus
 	End Function
 
+	Public Sub New(ByVal responseXml As String)
+		_responseDocument = New XmlDocument()
+		_responseDocument.LoadXml(responseXml)
+		_rootElement = _responseDocument.DocumentElement
+		_statusElement = _rootElement(ProtocolConstants.StatusElement)
+		_messageElement = _rootElement(ProtocolConstants.MessageElement)
+		If _statusElement IsNot Nothing Then
+			_responseStatus = _statusElement.InnerText
+		End If
+	End Sub
+
+	Protected Function GetPayload(ByVal name As String) As XmlElement
+		Return _rootElement(name)
+	End Function
+
+	Public Function getSystemMessage() As ProgramErrorState
+		If _messageElement Is Nothing Then
+			Return Nothing
+		End If
+		Return New ProgramErrorState(_messageElement.InnerText, _messageElement.GetAttribute(ProtocolConstants.TitleAttribute), _
+			CType(XmlConvert.ToInt32(_messageElement.GetAttribute(ProtocolConstants.ActionAttribute)), ProgramErrorState.ErrorAction))
+	End Function
+
 End Class

@@ -5,4 +5,15 @@ Public Class StoreHolder
 	''' </summary>
 	Private Shared _fileStore As IFileStore
 
+	Public Shared ReadOnly Property FileStore() As IFileStore
+		Get
+			If _fileStore Is Nothing Then
+				Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), Application.ProductName)
+				Directory.CreateDirectory(folder)
+				_fileStore = New BinaryFileStore(folder)
+			End If
+			Return _fileStore
+		End Get
+	End Property
+
 End Class

@@ -8,4 +8,20 @@ Public Class TableResponse
 
 	Private _tableElement As XmlElement
 
+	Private _rows As New List(Of ScoreHistory)()
+
+	Public Sub New(ByVal responseXml As String)
+		MyBase.New(responseXml)
+		_tableElement = GetPayload(ProtocolConstants.TableElement)
+		If _tableElement IsNot Nothing Then
+			For Each row As XmlElement In _tableElement.GetElementsByTagName(ProtocolConstants.RowElement)
+				_rows.Add(ScoreHistory.FromElement(row))
+			Next
+		End If
+	End Sub
+
+	Public Function GetRows() As ScoreHistory()
+		Return _rows.ToArray()
+	End Function
+
 End Class

@@ -3,12 +3,38 @@ Imports System.Xml
 
 Public MustInherit Partial Class XmlBuilder
 
-	Private Shared ReadOnly _encodingName As String
+	Private Shared ReadOnly _encodingName As String = ProtocolConstants.EncodingName
 	Private _builder As StringBuilder
 	Private _writer As XmlWriter
 	Private _settings As XmlWriterSettings
 
+	Protected Sub New()
+		_builder = New StringBuilder()
+		' The body is sent in this encoding, so the text carries no declaration of its own.
+		_settings = New XmlWriterSettings()
+		_settings.Encoding = Encoding.GetEncoding(_encodingName)
+		_settings.OmitXmlDeclaration = True
+	End Sub
+
 	Public MustOverride Function GetRootName() As String
+
+	Protected MustOverride Sub WriteBody(ByVal writer As XmlWriter)
+
+	Public MustOverride Function ParseResponse(ByVal responseXml As String) As StatusResponse
+
+	Private Sub __n97c95d4a578cda307d3f3237()
+		_writer.WriteStartElement(GetRootName())
+		WriteBody(_writer)
+		_writer.WriteEndElement()
+	End Sub
+
+	Protected Shared Sub WriteValues(ByVal writer As XmlWriter, ByVal name As String, ByVal values As Integer())
+		If values IsNot Nothing Then
+			For Each value As Integer In values
+				writer.WriteElementString(name, XmlConvert.ToString(value))
+			Next
+		End If
+	End Sub
 
 	Public Function getXML() As String
 		_writer = XmlWriter.Create(_builder, _settings)

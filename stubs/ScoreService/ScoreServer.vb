@@ -1,0 +1,139 @@
+' Stand-in for the live score service. It answers the program's raw-deflated XML requests from its
+' data file, read again for every request, and serves the live scores page made from the same data.
+Imports System.Configuration
+Imports System.IO.Compression
+Imports System.Net
+Imports System.Xml.Linq
+
+Public Class ScoreServer
+
+	Private ReadOnly _listener As New HttpListener()
+	Private ReadOnly _dataFile As String
+	Private ReadOnly _signedIn As New HashSet(Of String)()
+
+	Public Sub New(ByVal port As Integer, ByVal dataFile As String)
+		_dataFile = dataFile
+		_listener.Prefixes.Add("http://localhost:" & port & "/")
+	End Sub
+
+	Public Shared Sub Main()
+		Dim port As String = ConfigurationManager.AppSettings("Port")
+		Dim server As New ScoreServer(CInt(port), ConfigurationManager.AppSettings("DataFile"))
+		server.Start()
+		Console.WriteLine("Score service on port " & port & "; Ctrl+C stops it.")
+		Threading.Thread.Sleep(Threading.Timeout.Infinite)
+	End Sub
+
+	Public Sub Start()
+		_listener.Start()
+		_listener.BeginGetContext(AddressOf OnRequest, Nothing)
+	End Sub
+
+	Public Sub [Stop]()
+		_listener.Close()
+	End Sub
+
+	Private Sub OnRequest(ByVal result As IAsyncResult)
+		Dim context As HttpListenerContext
+		Try
+			context = _listener.EndGetContext(result)
+			_listener.BeginGetContext(AddressOf OnRequest, Nothing)
+		Catch ex As Exception
+			Return ' stopped
+		End Try
+		Dim body As Byte()
+		SyncLock _signedIn
+			Dim data As XElement = XElement.Load(_dataFile)
+			If context.Request.HttpMethod = "GET" Then
+				context.Response.ContentType = "text/html; charset=utf-8"
+				body = Text.Encoding.UTF8.GetBytes(Page(data).ToString())
+			Else
+				Using input As New DeflateStream(context.Request.InputStream, CompressionMode.Decompress)
+					Dim request As XElement = XElement.Load(input).Elements().First()
+					body = Compress(Answer(data, request, context.Request.Headers("X-Client-Id")).ToString())
+				End Using
+			End If
+		End SyncLock
+		context.Response.ContentLength64 = body.Length
+		context.Response.OutputStream.Write(body, 0, body.Length)
+		context.Response.Close()
+	End Sub
+
+	Private Function Answer(ByVal data As XElement, ByVal request As XElement, ByVal clientId As String) As XElement
+		Dim reply As XElement = <response><status>OK</status><%= data.<message> %></response>
+		Dim week As String = If(request.<week>.Value, data.@week)
+		Dim games As IEnumerable(Of XElement) = data.<game>
+		Select Case request.Name.LocalName
+			Case "signin"
+				_signedIn.Add(clientId)
+				Dim gamertag As String = If(request.<gamertag>.Value, "Player" & _signedIn.Count)
+				reply.Add(<signin><gamertag><%= gamertag %></gamertag></signin>)
+				Return reply
+			Case Else
+				If Not _signedIn.Contains(clientId) Then
+					reply.<status>.Value = "SESSION_EXPIRED"
+					Return reply
+				End If
+		End Select
+		Select Case request.Name.LocalName
+			Case "fixtures"
+				reply.Add(<fixtures week=<%= week %>><%= From g In games Where g.@week = week Select Game(data, g) %></fixtures>)
+			Case "results"
+				reply.Add(<results><%= From g In games Where g.@status = "3" AndAlso (request.<week>.Value Is Nothing OrElse g.@week = week) Select Game(data, g) %></results>)
+			Case "table"
+				reply.Add(<table><%= From row In Table(data) Order By CInt(row.@points) Descending, row.@name Select row %></table>)
+			Case "scores"
+				Dim asked As New HashSet(Of String)(From g In request.<game> Select g.@id)
+				reply.Add(<scores><%= From g In games Where asked.Contains(g.@id) Select Game(data, g) %></scores>)
+			Case "match"
+				week = If(request.@id = "0", data.@week, request.@id)
+				Dim known As Dictionary(Of String, String) = request.<game>.ToDictionary(Function(g) g.@id, Function(g) g.@status)
+				reply.Add(<match week=<%= week %>><%= From g In games Where g.@week = week AndAlso Not (known.ContainsKey(g.@id) AndAlso known(g.@id) = g.@status) Select Game(data, g) %></match>)
+		End Select
+		Return reply
+	End Function
+
+	''' <summary>A game of the data with its home and away teams.</summary>
+	Private Shared Function Game(ByVal data As XElement, ByVal g As XElement) As XElement
+		Dim result As New XElement(g)
+		For Each side As String In {"home", "away"}
+			result.Add(New XElement(side, data.<team>.First(Function(t) t.@short = g.Attribute(side).Value).Attributes()))
+		Next
+		Return result
+	End Function
+
+	''' <summary>A row a team from its finished games: 3 points a win, 1 a draw.</summary>
+	Private Shared Function Table(ByVal data As XElement) As IEnumerable(Of XElement)
+		Return From team In data.<team> Select TableRow(team, _
+			From g In data.<game> Where g.@status = "3" AndAlso (g.@home = team.@short OrElse g.@away = team.@short) _
+			Select Math.Sign(CInt(g.@homeScore) - CInt(g.@awayScore)) * If(g.@home = team.@short, 1, -1))
+	End Function
+
+	Private Shared Function TableRow(ByVal team As XElement, ByVal outcomes As IEnumerable(Of Integer)) As XElement
+		Dim won As Integer = outcomes.Count(Function(o) o > 0)
+		Dim drawn As Integer = outcomes.Count(Function(o) o = 0)
+		Dim lost As Integer = outcomes.Count(Function(o) o < 0)
+		Return <row id=<%= team.@id %> short=<%= team.@short %> name=<%= team.@name %>
+				   description=<%= String.Join(" ", outcomes.Count(), won, drawn, lost) %> points=<%= 3 * won + drawn %>/>
+	End Function
+
+	''' <summary>The live scores page: the current match week's games.</summary>
+	Private Shared Function Page(ByVal data As XElement) As XElement
+		Return <html><head><title>Live scores</title></head><body><h1>Match week <%= data.@week %></h1><table>
+			<%= From g In data.<game> Where g.@week = data.@week Let game = Game(data, g) Select
+				<tr><td><%= game.<home>.@name %></td><td><%= g.@homeScore %> - <%= g.@awayScore %></td>
+					<td><%= game.<away>.@name %></td><td><%= g.@minutes %>'</td></tr> %>
+			</table></body></html>
+	End Function
+
+	Private Shared Function Compress(ByVal xml As String) As Byte()
+		Using output As New IO.MemoryStream()
+			Using deflate As New DeflateStream(output, CompressionMode.Compress)
+				Dim bytes As Byte() = Text.Encoding.UTF8.GetBytes(xml)
+				deflate.Write(bytes, 0, bytes.Length)
+			End Using
+			Return output.ToArray()
+		End Using
+	End Function
+
+End Class
