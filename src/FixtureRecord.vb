@@ -36,29 +36,21 @@ Public Class FixtureRecord
 		Return _fixtures(CStr(id))
 	End Function
 
-	Public ReadOnly Property HomeTeam() As ScoreRecord
-		Get
-			Return _homeTeam
-		End Get
-	End Property
+	Public Function HomeTeam() As ScoreRecord
+		Return _homeTeam
+	End Function
 
-	Public ReadOnly Property AwayTeam() As ScoreRecord
-		Get
-			Return _awayTeam
-		End Get
-	End Property
+	Public Function AwayTeam() As ScoreRecord
+		Return _awayTeam
+	End Function
 
-	Public ReadOnly Property Game() As GameState
-		Get
-			Return _game
-		End Get
-	End Property
+	Public Function Game() As GameState
+		Return _game
+	End Function
 
-	Public ReadOnly Property KickOffDate() As String
-		Get
-			Return _dateFormat.format(_kickOff)
-		End Get
-	End Property
+	Public Function KickOffDate() As String
+		Return _dateFormat.format(_kickOff)
+	End Function
 
 	Public ReadOnly Property Status() As String
 		Get

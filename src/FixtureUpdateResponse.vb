@@ -28,11 +28,9 @@ Public Class FixtureUpdateResponse
 		_hasAlteredGames = _matchWeek.Count > 0
 	End Sub
 
-	Public ReadOnly Property HasAlteredGames() As Boolean
-		Get
-			Return _hasAlteredGames
-		End Get
-	End Property
+	Public Function HasAlteredGames() As Boolean
+		Return _hasAlteredGames
+	End Function
 
 	Public Function GetMatchWeek() As FixtureList
 		Return _matchWeek

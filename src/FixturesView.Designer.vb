@@ -66,7 +66,6 @@ Partial Class FixturesView
 		Controls.Add(pnlMessage)
 		Size = New Size(640, 380)
 		AddHandler bgwUpdate.DoWork, AddressOf bgwUpdate_DoWork
-		AddHandler bgwUpdate.RunWorkerCompleted, AddressOf bgwUpdate_RunWorkerCompleted
 		ResumeLayout(False)
 	End Sub
 

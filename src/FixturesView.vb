@@ -84,11 +84,9 @@ Partial Public Class FixturesView
 				affectedRows.add(item)
 			End If
 		Next
-		If HighlightChanges AndAlso affectedRows.size() > 0 Then
+		If HighlightChanges AndAlso affectedRows.size() > 0 AndAlso Not bgwUpdate.IsBusy Then
 			ColourRows(affectedRows, _highlightColour)
-			If Not bgwUpdate.IsBusy Then
-				bgwUpdate.RunWorkerAsync(affectedRows)
-			End If
+			bgwUpdate.RunWorkerAsync(affectedRows)
 		End If
 	End Sub
 
@@ -144,18 +142,6 @@ Partial Public Class FixturesView
 	Private Sub bgwUpdate_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs)
 		Threading.Thread.Sleep(HighlightSeconds * 1000)
 		Invoke(New UpdateRowsHandler(AddressOf ColourRows), e.Argument, Color.Empty)
-	End Sub
-
-	Private Sub bgwUpdate_RunWorkerCompleted(ByVal sender As Object, ByVal e As RunWorkerCompletedEventArgs)
-		Dim affectedRows As New java.util.ArrayList()
-		For Each item As ListViewItem In lvwFixtures.Items
-			If item.BackColor = _highlightColour Then
-				affectedRows.add(item)
-			End If
-		Next
-		If affectedRows.size() > 0 Then
-			bgwUpdate.RunWorkerAsync(affectedRows)
-		End If
 	End Sub
 
 End Class

@@ -38,15 +38,8 @@ Public Class GameState
 			game = New GameState(id)
 			_games.Add(game)
 		Else
-			If homeScore <> game._homeScore OrElse awayScore <> game._awayScore Then
-				changes = changes Or GameChanges.ScoreChanged
-			End If
-			If period <> game._period Then
-				changes = changes Or GameChanges.PeriodChanged
-			End If
-			If status <> game._status Then
-				changes = changes Or GameChanges.StatusChanged
-			End If
+			changes = If(homeScore <> game._homeScore OrElse awayScore <> game._awayScore, GameChanges.ScoreChanged, changes) _
+				Or If(period <> game._period, GameChanges.PeriodChanged, changes) Or If(status <> game._status, GameChanges.StatusChanged, changes)
 		End If
 		game._homeScore = homeScore
 		game._awayScore = awayScore
@@ -69,34 +62,24 @@ Public Class GameState
 		Return games
 	End Function
 
-	Public ReadOnly Property HomeScore() As Integer
-		Get
-			Return _homeScore
-		End Get
-	End Property
+	Public Function HomeScore() As Integer
+		Return _homeScore
+	End Function
 
-	Public ReadOnly Property AwayScore() As Integer
-		Get
-			Return _awayScore
-		End Get
-	End Property
+	Public Function AwayScore() As Integer
+		Return _awayScore
+	End Function
 
-	Public ReadOnly Property Status() As Integer
-		Get
-			Return _status
-		End Get
-	End Property
+	Public Function Status() As Integer
+		Return _status
+	End Function
 
-	Public ReadOnly Property Minutes() As Integer
-		Get
-			Return _minutes
-		End Get
-	End Property
+	Public Function Minutes() As Integer
+		Return _minutes
+	End Function
 
-	Public ReadOnly Property Changes() As GameChanges
-		Get
-			Return _changes
-		End Get
-	End Property
+	Public Function Changes() As GameChanges
+		Return _changes
+	End Function
 
 End Class

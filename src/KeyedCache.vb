@@ -23,11 +23,9 @@ Public Class KeyedCache
 		End Get
 	End Property
 
-	Public ReadOnly Property Count() As Integer
-		Get
-			Return _scores.size()
-		End Get
-	End Property
+	Public Function Count() As Integer
+		Return _scores.size()
+	End Function
 
 	Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
 		Dim items As New List(Of Object)()

@@ -89,16 +89,13 @@ Partial Class MainForm
 		liveScorePanel.Visible = False
 		stsMain.Items.Add(lblStatus)
 		lblStatus.Spring = True
-		lblStatus.TextAlign = ContentAlignment.MiddleLeft
 		cmsTray.Items.AddRange(New ToolStripItem() {cmsRestore, cmsExit})
 		nicTray.ContextMenuStrip = cmsTray
 		nicTray.Icon = SystemIcons.Application
 		nicTray.Text = "Live Scores"
 		ClientSize = New Size(640, 480)
 		Controls.AddRange(New Control() {fixturesView, liveScorePanel, btnRefresh, btnTable, btnScores, btnFixtures, picLogo, stsMain, mnuMain})
-		Icon = SystemIcons.Application
 		MainMenuStrip = mnuMain
-		MinimumSize = New Size(480, 320)
 		StartPosition = FormStartPosition.Manual
 		Text = "Live Scores"
 		AddHandler Load, AddressOf MainForm_Load

@@ -28,22 +28,16 @@ Public Class ScoreHistory
 		Return history
 	End Function
 
-	Public ReadOnly Property TeamName() As String
-		Get
-			Return _teamName
-		End Get
-	End Property
+	Public Function TeamName() As String
+		Return _teamName
+	End Function
 
-	Public ReadOnly Property Description() As String
-		Get
-			Return _description
-		End Get
-	End Property
+	Public Function Description() As String
+		Return _description
+	End Function
 
-	Public ReadOnly Property Score() As Integer
-		Get
-			Return _score
-		End Get
-	End Property
+	Public Function Score() As Integer
+		Return _score
+	End Function
 
 End Class

@@ -26,10 +26,8 @@ Public Class ScoreRecord
 		Return record
 	End Function
 
-	Public ReadOnly Property TeamName() As String
-		Get
-			Return _teamName
-		End Get
-	End Property
+	Public Function TeamName() As String
+		Return _teamName
+	End Function
 
 End Class

@@ -25,11 +25,9 @@ Public Class ScoreUpdateResponse
 		End If
 	End Sub
 
-	Public ReadOnly Property HasAlteredScores() As Boolean
-		Get
-			Return _hasAlteredScores
-		End Get
-	End Property
+	Public Function HasAlteredScores() As Boolean
+		Return _hasAlteredScores
+	End Function
 
 	Public Function GetScores() As ScoreCache
 		Return _scores

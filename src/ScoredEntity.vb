@@ -13,11 +13,9 @@ Public MustInherit Class ScoredEntity
 		Me.Key = key
 	End Sub
 
-	Public ReadOnly Property EntityId() As Integer
-		Get
-			Return _entityId
-		End Get
-	End Property
+	Public Function EntityId() As Integer
+		Return _entityId
+	End Function
 
 	Protected Shared Function ReadNumber(ByVal element As XmlElement, ByVal name As String) As Integer
 		Return XmlConvert.ToInt32(element.GetAttribute(name))

@@ -63,23 +63,18 @@ Public Class ScoreServer
 		Dim reply As XElement = <response><status>OK</status><%= data.<message> %></response>
 		Dim week As String = If(request.<week>.Value, data.@week)
 		Dim games As IEnumerable(Of XElement) = data.<game>
+		If request.Name <> "signin" AndAlso Not _signedIn.Contains(clientId) Then
+			reply.<status>.Value = "SESSION_EXPIRED"
+			Return reply
+		End If
 		Select Case request.Name.LocalName
 			Case "signin"
 				_signedIn.Add(clientId)
-				Dim gamertag As String = If(request.<gamertag>.Value, "Player" & _signedIn.Count)
-				reply.Add(<signin><gamertag><%= gamertag %></gamertag></signin>)
-				Return reply
-			Case Else
-				If Not _signedIn.Contains(clientId) Then
-					reply.<status>.Value = "SESSION_EXPIRED"
-					Return reply
-				End If
-		End Select
-		Select Case request.Name.LocalName
+				reply.Add(<signin><gamertag><%= If(request.<gamertag>.Value, "Player" & _signedIn.Count) %></gamertag></signin>)
 			Case "fixtures"
 				reply.Add(<fixtures week=<%= week %>><%= From g In games Where g.@week = week Select Game(data, g) %></fixtures>)
 			Case "results"
-				reply.Add(<results><%= From g In games Where g.@status = "3" AndAlso (request.<week>.Value Is Nothing OrElse g.@week = week) Select Game(data, g) %></results>)
+				reply.Add(<results><%= From g In games Where g.@status = "3" Select Game(data, g) %></results>)
 			Case "table"
 				reply.Add(<table><%= From row In Table(data) Order By CInt(row.@points) Descending, row.@name Select row %></table>)
 			Case "scores"
@@ -117,12 +112,10 @@ Public Class ScoreServer
 				   description=<%= String.Join(" ", outcomes.Count(), won, drawn, lost) %> points=<%= 3 * won + drawn %>/>
 	End Function
 
-	''' <summary>The live scores page: the current match week's games.</summary>
+	' The live scores page: the current match week's games.
 	Private Shared Function Page(ByVal data As XElement) As XElement
-		Return <html><head><title>Live scores</title></head><body><h1>Match week <%= data.@week %></h1><table>
-			<%= From g In data.<game> Where g.@week = data.@week Let game = Game(data, g) Select
-				<tr><td><%= game.<home>.@name %></td><td><%= g.@homeScore %> - <%= g.@awayScore %></td>
-					<td><%= game.<away>.@name %></td><td><%= g.@minutes %>'</td></tr> %>
+		Return <html><body><table><%= From g In data.<game> Where g.@week = data.@week Let game = Game(data, g) Select
+			<tr><td><%= game.<home>.@name %></td><td><%= g.@homeScore %> - <%= g.@awayScore %></td><td><%= game.<away>.@name %></td></tr> %>
 			</table></body></html>
 	End Function
 

@@ -27,14 +27,11 @@ Namespace java.net
 			_request = request
 		End Sub
 
+		' HttpWebRequest bypasses caches, never asks the user, always reads the reply, writes a body
+		' when asked for its stream and connects when it sends: these five have nothing to set.
 		Public Sub setUseCaches(ByVal useCaches As Boolean)
-			If Not useCaches Then
-				_request.CachePolicy = New Cache.RequestCachePolicy(Cache.RequestCacheLevel.NoCacheNoStore)
-			End If
 		End Sub
 
-		' HttpWebRequest never asks the user, always reads the reply, writes a body when asked for its
-		' stream and connects when it sends: these four have nothing to set.
 		Public Sub setAllowUserInteraction(ByVal allow As Boolean)
 		End Sub
 

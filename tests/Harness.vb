@@ -1,0 +1,75 @@
+Imports System.Reflection
+Imports System.Xml.Linq
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+' Runs the score service stand-in on a free port with the tests' own data, points the program's
+' RequestSender at it, and reaches the windows' controls.
+Public Module Harness
+
+	Public ReadOnly DataFile As String = Path.GetTempFileName()
+	Private ReadOnly _port As Integer = FreePort()
+	Private _server As ScoreServer
+
+	Public Function TestData() As XElement
+		Return <data week="2"><team id="1" short="A" name="Alpha"/><team id="2" short="B" name="Beta"/><team id="3" short="C" name="Gamma"/>
+				   <game id="1" week="1" kickoff="2026-12-05 15:00" home="A" away="B" homeScore="2" awayScore="0" period="2" minutes="90" status="3"/>
+				   <game id="2" week="2" kickoff="2026-12-12 15:00" home="B" away="C" homeScore="1" awayScore="0" period="1" minutes="30" status="1"/>
+				   <game id="3" week="2" kickoff="2026-12-13 15:00" home="C" away="A" homeScore="0" awayScore="0" period="0" minutes="0" status="0"/></data>
+	End Function
+
+	' A restarted stand-in knows no client: the program signs in first, as after its own start, unless
+	' keepSession leaves it to find its session expired.
+	Public Sub StartService(Optional ByVal data As XElement = Nothing, Optional ByVal keepSession As Boolean = False)
+		StopService()
+		Call If(data, TestData()).Save(DataFile)
+		_server = New ScoreServer(_port, DataFile)
+		_server.Start()
+		SetField(RequestSender.GetInstance(), "serviceUrl", New java.net.URL("http://localhost:" & _port & "/"))
+		SetField(RequestSender.GetInstance(), "loggedIn", keepSession)
+	End Sub
+
+	Public Sub StopService()
+		If _server IsNot Nothing Then
+			_server.Stop()
+		End If
+	End Sub
+
+	Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
+		Return CType(owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), T)
+	End Function
+
+	Public Sub SetField(ByVal owner As Object, ByVal name As String, ByVal value As Object)
+		owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(owner, value)
+	End Sub
+
+	Public Sub Click(ByVal owner As Object, ByVal name As String)
+		Field(Of Object)(owner, name).PerformClick()
+	End Sub
+
+	' The main window as Sub Main shows it.
+	Public Function ShowMainForm() As MainForm
+		AppInstance.ShutdownEvent = New Threading.EventWaitHandle(False, Threading.EventResetMode.ManualReset)
+		ShowMainForm = New MainForm()
+		ShowMainForm.Show()
+	End Function
+
+	Public Function Rows(ByVal form As MainForm) As ListViewItem()
+		Return Field(Of ListView)(Field(Of FixturesView)(form, "fixturesView"), "lvwFixtures").Items.Cast(Of ListViewItem)().ToArray()
+	End Function
+
+	Public Sub WaitFor(ByVal condition As Func(Of Boolean))
+		Dim timeout As DateTime = DateTime.Now.AddSeconds(10)
+		While Not condition() AndAlso DateTime.Now < timeout
+			Application.DoEvents()
+		End While
+	End Sub
+
+	Private Function FreePort() As Integer
+		Dim listener As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+		listener.Start()
+		FreePort = CType(listener.LocalEndpoint, Net.IPEndPoint).Port
+		listener.Stop()
+	End Function
+
+End Module

@@ -1,0 +1,66 @@
+Imports System.Xml.Linq
+
+Public Class ServiceTests
+
+	Private Function Send(ByVal request As XmlBuilder) As StatusResponse
+		Return RequestSender.GetInstance().Send(request)
+	End Function
+
+	<Fact>
+	Public Sub SignInStoresTheGamertagAndSendsItNextTime()
+		SettingsDefaults.SetGamertag(String.Empty)
+		StartService()
+		Send(New FixturesXml())
+		Dim gamertag As String = SettingsDefaults.GetGamertag()
+		Assert.StartsWith("Player", gamertag)
+		StartService()
+		Assert.Equal(ProtocolConstants.StatusOk, Send(New FixturesXml()).getResponseStatus())
+		Assert.Equal(gamertag, SettingsDefaults.GetGamertag())
+	End Sub
+
+	<Fact>
+	Public Sub EachRequestGetsItsReply()
+		Dim data As XElement = TestData()
+		StartService(data)
+		Dim fixtures As FixtureList = DirectCast(Send(New FixturesXml()), FixtureListResponse).GetFixtures()
+		Assert.Equal("Beta Gamma", fixtures.GetFixtures()(0).HomeTeam.TeamName & " " & fixtures.GetFixtures()(0).AwayTeam.TeamName)
+		Assert.Equal(2, fixtures.Count)
+		Assert.Equal("1", DirectCast(Send(New ResultXml()), ResultsResponse).GetResults().GetFixtures().Single().Key)
+		Dim table As ScoreHistory() = DirectCast(Send(New ScoreTableXml()), TableResponse).GetRows()
+		Assert.Equal("Alpha 1 1 0 0 3,Beta 1 0 0 1 0,Gamma 0 0 0 0 0", String.Join(",", table.Select(Function(r) r.TeamName & " " & r.Description & " " & r.Score)))
+		data.<game>(1).@homeScore = "2"
+		data.<game>(2).@status = "1"
+		data.Save(DataFile)
+		Dim scores As New FixtureXml()
+		scores.Scores = GameState.GetGames(True)
+		Dim altered As ScoreCache = DirectCast(Send(scores), ScoreUpdateResponse).GetScores()
+		Assert.Equal(GameState.GameChanges.ScoreChanged, DirectCast(altered.Cast(Of GameState).Single(), GameState).Changes)
+		Dim match As New MatchXml()
+		match.Fixtures = fixtures
+		Dim changed As FixtureRecord = DirectCast(Send(match), FixtureUpdateResponse).GetMatchWeek().GetFixtures().Single()
+		Assert.Equal(GameState.GameChanges.StatusChanged, changed.Game.Changes)
+	End Sub
+
+	<Fact>
+	Public Sub StoppedServiceThrowsAfterItsRetries()
+		StopService()
+		Assert.Throws(Of java.io.IOException)(Function() Send(New FixturesXml()))
+	End Sub
+
+	<Fact>
+	Public Sub ExpiredSessionSignsInAgain()
+		StartService()
+		Send(New FixturesXml())
+		StartService(keepSession:=True)
+		Assert.Equal(ProtocolConstants.StatusSessionExpired, Send(New FixturesXml()).getResponseStatus())
+		Assert.Equal(ProtocolConstants.StatusOk, Send(New FixturesXml()).getResponseStatus())
+	End Sub
+
+	<Fact>
+	Public Sub MessageBecomesProgramErrorState()
+		Dim message As ProgramErrorState = New StatusResponse("<r><status>OK</status><message title=""Down"" action=""1"">Closing</message></r>").getSystemMessage()
+		Assert.Equal("Down Closing HALT_PROGRAM", message.GetTitle() & " " & message.GetMessage() & " " & message.GetAction().ToString())
+		Assert.Null(New StatusResponse("<r><status>OK</status></r>").getSystemMessage())
+	End Sub
+
+End Class
