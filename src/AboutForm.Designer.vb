@@ -30,7 +30,6 @@ Partial Class AboutForm
 		btnOK.Location = New Point(285, 130)
 		btnOK.Text = "OK"
 		AcceptButton = btnOK
-		CancelButton = btnOK
 		ClientSize = New Size(372, 165)
 		Controls.Add(picLogo)
 		Controls.Add(lblTitle)
@@ -38,10 +37,6 @@ Partial Class AboutForm
 		Controls.Add(lblDescription)
 		Controls.Add(btnOK)
 		FormBorderStyle = FormBorderStyle.FixedDialog
-		MaximizeBox = False
-		MinimizeBox = False
-		ShowInTaskbar = False
-		StartPosition = FormStartPosition.CenterParent
 		AddHandler Load, AddressOf AboutForm_Load
 		ResumeLayout(False)
 		PerformLayout()

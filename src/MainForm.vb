@@ -30,17 +30,13 @@ Partial Public Class MainForm
 		End If
 		mnuAlwaysOnTop.Checked = settings.AlwaysOnTop
 		ApplySettings()
-		Dim scores As ScoreCache = TryCast(StoreHolder.FileStore.readObject(ScoreCache.CacheFileName), ScoreCache)
-		If scores IsNot Nothing Then
-			ScoreRecord.SharedScores = scores
-		End If
+		ScoreRecord.SharedScores = If(StoreHolder.FileStore.readObject(ScoreCache.CacheFileName), ScoreRecord.SharedScores)
 		_shutdownWait = ThreadPool.RegisterWaitForSingleObject(AppInstance.ShutdownEvent, AddressOf OnShutdown, Nothing, Timeout.Infinite, True)
 		_updateEvents = New AutoResetEvent(ScoreUpdater.UpdateEvent.APPLICATION_EXITING_INDEX) {}
 		For index As Integer = 0 To _updateEvents.Length - 1
 			_updateEvents(index) = New AutoResetEvent(False)
 		Next
-		Dim updater As New ScoreUpdater(Me, _updateEvents)
-		_updateThread = New Thread(AddressOf updater.Run)
+		_updateThread = New Thread(AddressOf New ScoreUpdater(Me, _updateEvents).Run)
 		_updateThread.IsBackground = True
 		_updateThread.Start()
 		ShowFixtures()
@@ -110,6 +106,7 @@ Partial Public Class MainForm
 			Return
 		End If
 		fixturesView.UpdateScores(alteredScores)
+		' Balloon tips tell of goals, or of the end of a period (a period or status change), or of nothing.
 		Dim wanted As GameState.GameChanges = GameState.GameChanges.NoChange
 		Select Case SettingsDefaults.Settings.BallonScoreDisplayPrefs
 			Case SettingsDefaults.BallonScoreDisplay.DISPLAY_GOALS
@@ -117,14 +114,10 @@ Partial Public Class MainForm
 			Case SettingsDefaults.BallonScoreDisplay.DISPLAY_END_OF_PERIOD
 				wanted = GameState.GameChanges.PeriodChanged Or GameState.GameChanges.StatusChanged
 		End Select
-		Dim lines As New List(Of String)()
-		For Each game As GameState In alteredScores
-			Dim fixture As FixtureRecord = FixtureRecord.GetFixture(game.EntityId)
-			If (game.Changes And wanted) <> 0 AndAlso fixture IsNot Nothing Then
-				lines.Add(String.Format(ProtocolConstants.ScoreLineFormat, fixture.HomeTeam.TeamName, game.HomeScore, game.AwayScore, fixture.AwayTeam.TeamName))
-			End If
-		Next
-		If lines.Count > 0 Then
+		Dim lines As String() = (From game As GameState In alteredScores Let fixture = FixtureRecord.GetFixture(game.EntityId)
+								 Where (game.Changes And wanted) <> 0 Select String.Format(ProtocolConstants.ScoreLineFormat,
+									fixture.HomeTeam.TeamName, game.HomeScore, game.AwayScore, fixture.AwayTeam.TeamName)).ToArray()
+		If lines.Length > 0 Then
 			nicTray.BalloonTipTitle = Text
 			nicTray.BalloonTipText = String.Join(Environment.NewLine, lines)
 			nicTray.ShowBalloonTip(BalloonTipTimeout)
@@ -151,14 +144,15 @@ Partial Public Class MainForm
 
 	Private Sub MainForm_Resize()
 		If WindowState = FormWindowState.Minimized AndAlso SettingsDefaults.Settings.MinimiseToSysTray Then
+			' Normal while hidden, so that Show brings it back as it was.
 			Hide()
+			WindowState = FormWindowState.Normal
 			nicTray.Visible = True
 		End If
 	End Sub
 
 	Private Sub RestoreWindow()
 		Show()
-		WindowState = FormWindowState.Normal
 		Activate()
 		nicTray.Visible = SettingsDefaults.Settings.DisplayTrayIcon
 	End Sub

@@ -81,8 +81,6 @@ Partial Class SettingsForm
 		HelpButton = True
 		MaximizeBox = False
 		MinimizeBox = False
-		ShowInTaskbar = False
-		StartPosition = FormStartPosition.CenterParent
 		Text = "Settings"
 		AddHandler btnOK.Click, AddressOf btnOK_Click
 		ResumeLayout(False)

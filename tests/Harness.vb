@@ -4,12 +4,12 @@ Imports System.Xml.Linq
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ' Runs the score service stand-in on a free port with the tests' own data, points the program's
-' RequestSender at it, and reaches the windows' controls.
+' RequestSender at it, and reaches the windows' private controls.
 Public Module Harness
 
 	Public ReadOnly DataFile As String = Path.GetTempFileName()
-	Private ReadOnly _port As Integer = FreePort()
 	Private _server As ScoreServer
+	Private ReadOnly _port As Integer = FreePort()
 
 	Public Function TestData() As XElement
 		Return <data week="2"><team id="1" short="A" name="Alpha"/><team id="2" short="B" name="Beta"/><team id="3" short="C" name="Gamma"/>
@@ -25,37 +25,28 @@ Public Module Harness
 		Call If(data, TestData()).Save(DataFile)
 		_server = New ScoreServer(_port, DataFile)
 		_server.Start()
-		SetField(RequestSender.GetInstance(), "serviceUrl", New java.net.URL("http://localhost:" & _port & "/"))
-		SetField(RequestSender.GetInstance(), "loggedIn", keepSession)
+		Dim sender As RequestSender = RequestSender.GetInstance()
+		sender.GetType().GetField("serviceUrl", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(sender, New java.net.URL("http://localhost:" & _port & "/"))
+		sender.GetType().GetField("loggedIn", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(sender, keepSession)
 	End Sub
 
 	Public Sub StopService()
-		If _server IsNot Nothing Then
-			_server.Stop()
-		End If
+		_server?.Stop()
 	End Sub
 
-	Public Function Field(Of T)(ByVal owner As Object, ByVal name As String) As T
-		Return CType(owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner), T)
+	Public Function Field(ByVal owner As Object, ByVal name As String) As Object
+		Return owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner)
 	End Function
-
-	Public Sub SetField(ByVal owner As Object, ByVal name As String, ByVal value As Object)
-		owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(owner, value)
-	End Sub
-
-	Public Sub Click(ByVal owner As Object, ByVal name As String)
-		Field(Of Object)(owner, name).PerformClick()
-	End Sub
 
 	' The main window as Sub Main shows it.
 	Public Function ShowMainForm() As MainForm
-		AppInstance.ShutdownEvent = New Threading.EventWaitHandle(False, Threading.EventResetMode.ManualReset)
+		AppInstance.ShutdownEvent = New Threading.ManualResetEvent(False)
 		ShowMainForm = New MainForm()
 		ShowMainForm.Show()
 	End Function
 
 	Public Function Rows(ByVal form As MainForm) As ListViewItem()
-		Return Field(Of ListView)(Field(Of FixturesView)(form, "fixturesView"), "lvwFixtures").Items.Cast(Of ListViewItem)().ToArray()
+		Return CType(Field(Field(form, "fixturesView"), "lvwFixtures"), ListView).Items.Cast(Of ListViewItem)().ToArray()
 	End Function
 
 	Public Sub WaitFor(ByVal condition As Func(Of Boolean))

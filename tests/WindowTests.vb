@@ -14,18 +14,34 @@ Public Class WindowTests
 	End Sub
 
 	<Fact>
-	Public Sub ViewsFillTheListFromTheService()
+	Public Sub MainWindowShowsEachViewAndExitSavesBoundsAndCache()
+		SettingsDefaults.Settings.MinimiseToSysTray = True
 		StartService()
 		Dim form As MainForm = ShowMainForm()
 		Assert.Equal("Beta 1 0 Gamma 12/12/2026 30'", String.Join(" ", Rows(form)(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(s) s.Text)))
-		Click(form, "mnuResults")
+		Field(form, "mnuResults").PerformClick()
 		Assert.Equal("Alpha", Rows(form).Single().Text)
-		Click(form, "btnTable")
+		Field(form, "btnTable").PerformClick()
 		Assert.Equal("Alpha,Beta,Gamma", String.Join(",", Rows(form).Select(Function(r) r.Text)))
-		form.Close()
+		Field(form, "btnScores").PerformClick()
+		Assert.True(Field(form, "liveScorePanel").Visible And Field(Field(form, "liveScorePanel"), "tmrRefresh").Enabled)
+		Field(form, "mnuAlwaysOnTop").PerformClick()
+		Assert.True(form.TopMost And New AppSettings().AlwaysOnTop)
+		Field(form, "mnuAlwaysOnTop").PerformClick()
+		form.WindowState = FormWindowState.Minimized
+		WaitFor(Function() Not form.Visible)
+		Assert.False(form.Visible)
+		Field(form, "cmsRestore").PerformClick()
+		WaitFor(Function() form.Visible)
+		Assert.True(form.Visible)
+		form.Bounds = New Rectangle(10, 20, 600, 400)
+		Field(form, "mnuExit").PerformClick()
+		WaitFor(Function() form.IsDisposed)
+		Assert.Equal(New Rectangle(10, 20, 600, 400), New AppSettings().MainWindowBounds)
+		Assert.Equal("Gamma", CObj(CType(StoreHolder.FileStore.readObject(ScoreCache.CacheFileName), ScoreCache)("C")).TeamName)
 		StopService()
 		form = ShowMainForm()
-		Assert.True(Field(Of Panel)(Field(Of FixturesView)(form, "fixturesView"), "pnlMessage").Visible)
+		Assert.True(Field(Field(form, "fixturesView"), "pnlMessage").Visible)
 		form.Close()
 	End Sub
 
@@ -42,23 +58,11 @@ Public Class WindowTests
 		data.<game>(1).@homeScore = "2"
 		data.<game>(1).@period = period
 		data.Save(DataFile)
-		Click(form, "btnRefresh")
+		Field(form, "btnRefresh").PerformClick()
 		WaitFor(Function() Rows(form)(0).BackColor = Color.Gold)
-		Assert.Equal("2", Rows(form)(0).SubItems(1).Text)
-		Assert.Equal(Color.Gold, Rows(form)(0).BackColor)
-		Assert.Equal(balloon, Field(Of NotifyIcon)(form, "nicTray").BalloonTipText)
+		Assert.Equal("2 Gold", Rows(form)(0).SubItems(1).Text & " " & Rows(form)(0).BackColor.Name)
+		Assert.Equal(balloon, Field(form, "nicTray").BalloonTipText)
 		form.Close()
-	End Sub
-
-	<Fact>
-	Public Sub ExitSavesBoundsAndScoreCache()
-		StartService()
-		Dim form As MainForm = ShowMainForm()
-		form.Bounds = New Rectangle(10, 20, 600, 400)
-		Click(form, "mnuExit")
-		WaitFor(Function() form.IsDisposed)
-		Assert.Equal(New Rectangle(10, 20, 600, 400), New AppSettings().MainWindowBounds)
-		Assert.Equal("Gamma", DirectCast(DirectCast(StoreHolder.FileStore.readObject(ScoreCache.CacheFileName), ScoreCache)("C"), ScoreRecord).TeamName)
 	End Sub
 
 	<Fact>
@@ -66,26 +70,24 @@ Public Class WindowTests
 		Dim form As New MainForm()
 		Dim settingsForm As New SettingsForm(form)
 		settingsForm.Show()
-		Field(Of TextBox)(settingsForm, "txtScoreUpdateDelay").Text = "5"
-		Click(settingsForm, "btnOK")
-		Assert.Equal("Enter whole seconds from 10 to 600.", Field(Of Label)(settingsForm, "lblValidScoreDelayValue").Text)
-		Click(settingsForm, "btnCancel")
+		Field(settingsForm, "txtScoreUpdateDelay").Text = "5"
+		Field(settingsForm, "btnOK").PerformClick()
+		Assert.Equal("Enter whole seconds from 10 to 600.", Field(settingsForm, "lblValidScoreDelayValue").Text)
+		Field(settingsForm, "btnCancel").PerformClick()
 		Assert.NotEqual(5, New AppSettings().ScoreUpdateDelay)
 		settingsForm = New SettingsForm(form)
 		settingsForm.Show()
-		Field(Of TextBox)(settingsForm, "txtScoreUpdateDelay").Text = "20"
-		Field(Of RadioButton)(settingsForm, "optBalloonTipDisplayNone").Checked = True
-		Click(settingsForm, "btnOK")
-		Assert.Equal(20, New AppSettings().ScoreUpdateDelay)
-		Assert.Equal(SettingsDefaults.BallonScoreDisplay.DISPLAY_NONE, New AppSettings().BallonScoreDisplayPrefs)
-		Assert.Equal(20000, Field(Of Timer)(form, "tmrUpdate").Interval)
+		Field(settingsForm, "txtScoreUpdateDelay").Text = "20"
+		Field(settingsForm, "optBalloonTipDisplayNone").Checked = True
+		Field(settingsForm, "btnOK").PerformClick()
+		Assert.Equal("20 DISPLAY_NONE 20000", String.Join(" ", New AppSettings().ScoreUpdateDelay, New AppSettings().BallonScoreDisplayPrefs, Field(form, "tmrUpdate").Interval))
 	End Sub
 
 	<Fact>
 	Public Sub AboutShowsTitleAndVersion()
 		Dim about As New AboutForm()
 		about.Show()
-		Assert.Equal("Live Scores Version 1.0.0.0", Field(Of Label)(about, "lblTitle").Text & " " & Field(Of Label)(about, "lblVersion").Text)
+		Assert.Equal("Live Scores Version 1.0.0.0", Field(about, "lblTitle").Text & " " & Field(about, "lblVersion").Text)
 	End Sub
 
 End Class

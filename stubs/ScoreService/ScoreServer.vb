@@ -18,8 +18,7 @@ Public Class ScoreServer
 
 	Public Shared Sub Main()
 		Dim port As String = ConfigurationManager.AppSettings("Port")
-		Dim server As New ScoreServer(CInt(port), ConfigurationManager.AppSettings("DataFile"))
-		server.Start()
+		Call New ScoreServer(CInt(port), ConfigurationManager.AppSettings("DataFile")).Start()
 		Console.WriteLine("Score service on port " & port & "; Ctrl+C stops it.")
 		Threading.Thread.Sleep(Threading.Timeout.Infinite)
 	End Sub
@@ -41,21 +40,22 @@ Public Class ScoreServer
 		Catch ex As Exception
 			Return ' stopped
 		End Try
-		Dim body As Byte()
+		Dim body As New IO.MemoryStream()
 		SyncLock _signedIn
 			Dim data As XElement = XElement.Load(_dataFile)
 			If context.Request.HttpMethod = "GET" Then
-				context.Response.ContentType = "text/html; charset=utf-8"
-				body = Text.Encoding.UTF8.GetBytes(Page(data).ToString())
+				context.Response.ContentType = "text/html"
+				Page(data).Save(body)
 			Else
-				Using input As New DeflateStream(context.Request.InputStream, CompressionMode.Decompress)
-					Dim request As XElement = XElement.Load(input).Elements().First()
-					body = Compress(Answer(data, request, context.Request.Headers("X-Client-Id")).ToString())
+				Dim request As XElement = XElement.Load(New DeflateStream(context.Request.InputStream, CompressionMode.Decompress)).Elements().First()
+				Dim reply As Byte() = Text.Encoding.UTF8.GetBytes(Answer(data, request, context.Request.Headers("X-Client-Id")).ToString())
+				Using deflate As New DeflateStream(body, CompressionMode.Compress, True)
+					deflate.Write(reply, 0, reply.Length)
 				End Using
 			End If
 		End SyncLock
 		context.Response.ContentLength64 = body.Length
-		context.Response.OutputStream.Write(body, 0, body.Length)
+		body.WriteTo(context.Response.OutputStream)
 		context.Response.Close()
 	End Sub
 
@@ -72,61 +72,47 @@ Public Class ScoreServer
 				_signedIn.Add(clientId)
 				reply.Add(<signin><gamertag><%= If(request.<gamertag>.Value, "Player" & _signedIn.Count) %></gamertag></signin>)
 			Case "fixtures"
-				reply.Add(<fixtures week=<%= week %>><%= From g In games Where g.@week = week Select Game(data, g) %></fixtures>)
+				reply.Add(<fixtures><%= From g In games Where g.@week = week Select Game(data, g) %></fixtures>)
 			Case "results"
 				reply.Add(<results><%= From g In games Where g.@status = "3" Select Game(data, g) %></results>)
 			Case "table"
-				reply.Add(<table><%= From row In Table(data) Order By CInt(row.@points) Descending, row.@name Select row %></table>)
+				reply.Add(<table><%= From t In data.<team> Let row = TableRow(t, games) Order By CInt(row.@points) Descending, t.@name Select row %></table>)
 			Case "scores"
 				Dim asked As New HashSet(Of String)(From g In request.<game> Select g.@id)
 				reply.Add(<scores><%= From g In games Where asked.Contains(g.@id) Select Game(data, g) %></scores>)
 			Case "match"
+				' The match week's games whose status differs from the one the request knows.
 				week = If(request.@id = "0", data.@week, request.@id)
 				Dim known As Dictionary(Of String, String) = request.<game>.ToDictionary(Function(g) g.@id, Function(g) g.@status)
-				reply.Add(<match week=<%= week %>><%= From g In games Where g.@week = week AndAlso Not (known.ContainsKey(g.@id) AndAlso known(g.@id) = g.@status) Select Game(data, g) %></match>)
+				reply.Add(<match week=<%= week %>><%= From g In games Where g.@week = week AndAlso
+					Not (known.ContainsKey(g.@id) AndAlso known(g.@id) = g.@status) Select Game(data, g) %></match>)
 		End Select
 		Return reply
 	End Function
 
-	''' <summary>A game of the data with its home and away teams.</summary>
+	' A game of the data with its home and away teams.
 	Private Shared Function Game(ByVal data As XElement, ByVal g As XElement) As XElement
-		Dim result As New XElement(g)
+		Game = New XElement(g)
 		For Each side As String In {"home", "away"}
-			result.Add(New XElement(side, data.<team>.First(Function(t) t.@short = g.Attribute(side).Value).Attributes()))
+			Game.Add(New XElement(side, data.<team>.First(Function(t) t.@short = g.Attribute(side).Value).Attributes()))
 		Next
-		Return result
 	End Function
 
-	''' <summary>A row a team from its finished games: 3 points a win, 1 a draw.</summary>
-	Private Shared Function Table(ByVal data As XElement) As IEnumerable(Of XElement)
-		Return From team In data.<team> Select TableRow(team, _
-			From g In data.<game> Where g.@status = "3" AndAlso (g.@home = team.@short OrElse g.@away = team.@short) _
-			Select Math.Sign(CInt(g.@homeScore) - CInt(g.@awayScore)) * If(g.@home = team.@short, 1, -1))
-	End Function
-
-	Private Shared Function TableRow(ByVal team As XElement, ByVal outcomes As IEnumerable(Of Integer)) As XElement
+	' A team's row of the table, from its finished games: 3 points a win, 1 a draw.
+	Private Shared Function TableRow(ByVal team As XElement, ByVal games As IEnumerable(Of XElement)) As XElement
+		Dim outcomes As Integer() = (From g In games Where g.@status = "3" AndAlso (g.@home = team.@short OrElse g.@away = team.@short)
+									 Select Math.Sign(CInt(g.@homeScore) - CInt(g.@awayScore)) * If(g.@home = team.@short, 1, -1)).ToArray()
 		Dim won As Integer = outcomes.Count(Function(o) o > 0)
 		Dim drawn As Integer = outcomes.Count(Function(o) o = 0)
-		Dim lost As Integer = outcomes.Count(Function(o) o < 0)
-		Return <row id=<%= team.@id %> short=<%= team.@short %> name=<%= team.@name %>
-				   description=<%= String.Join(" ", outcomes.Count(), won, drawn, lost) %> points=<%= 3 * won + drawn %>/>
+		Return <row id=<%= team.@id %> short=<%= team.@short %> name=<%= team.@name %> points=<%= 3 * won + drawn %>
+				   description=<%= String.Join(" ", outcomes.Length, won, drawn, outcomes.Length - won - drawn) %>/>
 	End Function
 
 	' The live scores page: the current match week's games.
 	Private Shared Function Page(ByVal data As XElement) As XElement
-		Return <html><body><table><%= From g In data.<game> Where g.@week = data.@week Let game = Game(data, g) Select
-			<tr><td><%= game.<home>.@name %></td><td><%= g.@homeScore %> - <%= g.@awayScore %></td><td><%= game.<away>.@name %></td></tr> %>
-			</table></body></html>
-	End Function
-
-	Private Shared Function Compress(ByVal xml As String) As Byte()
-		Using output As New IO.MemoryStream()
-			Using deflate As New DeflateStream(output, CompressionMode.Compress)
-				Dim bytes As Byte() = Text.Encoding.UTF8.GetBytes(xml)
-				deflate.Write(bytes, 0, bytes.Length)
-			End Using
-			Return output.ToArray()
-		End Using
+		Return <html><body><table><%= From g In data.<game> Where g.@week = data.@week Let game = ScoreServer.Game(data, g) Select
+										<tr><td><%= game.<home>.@name %></td><td><%= g.@homeScore %> - <%= g.@awayScore %></td><td><%= game.<away>.@name %></td></tr> %>
+				   </table></body></html>
 	End Function
 
 End Class
