@@ -2,19 +2,14 @@
 Partial Class AboutForm
 	Inherits System.Windows.Forms.Form
 
-	Private btnOK As System.Windows.Forms.Button
-	Private picLogo As System.Windows.Forms.PictureBox
-	Private lblTitle As System.Windows.Forms.Label
-	Private lblVersion As System.Windows.Forms.Label
-	Private lblDescription As System.Windows.Forms.Label
+	Private btnOK As New System.Windows.Forms.Button()
+	Private picLogo As New System.Windows.Forms.PictureBox()
+	Private lblTitle As New System.Windows.Forms.Label()
+	Private lblVersion As New System.Windows.Forms.Label()
+	Private lblDescription As New System.Windows.Forms.Label()
 	Private components As System.ComponentModel.IContainer
 
 	Private Sub InitializeComponent()
-		picLogo = New PictureBox()
-		lblTitle = New Label()
-		lblVersion = New Label()
-		lblDescription = New Label()
-		btnOK = New Button()
 		SuspendLayout()
 		picLogo.BorderStyle = BorderStyle.FixedSingle
 		picLogo.Location = New Point(12, 12)

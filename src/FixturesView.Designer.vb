@@ -2,33 +2,21 @@
 Partial Class FixturesView
 	Inherits System.Windows.Forms.UserControl
 
-	Private pnlFixtures As System.Windows.Forms.Panel
-	Private lvwFixtures As System.Windows.Forms.ListView
-	Private colDate As System.Windows.Forms.ColumnHeader
-	Private colHome As System.Windows.Forms.ColumnHeader
-	Private colAway As System.Windows.Forms.ColumnHeader
+	Private pnlFixtures As New System.Windows.Forms.Panel()
+	Private lvwFixtures As New System.Windows.Forms.ListView()
+	Private colDate As New System.Windows.Forms.ColumnHeader()
+	Private colHome As New System.Windows.Forms.ColumnHeader()
+	Private colAway As New System.Windows.Forms.ColumnHeader()
 	Private components As System.ComponentModel.IContainer
-	Private colHomeScore As System.Windows.Forms.ColumnHeader
-	Private colAwayScore As System.Windows.Forms.ColumnHeader
-	Private colStatus As System.Windows.Forms.ColumnHeader
-	Private lblNoFixtures As System.Windows.Forms.Label
-	Private bgwUpdate As System.ComponentModel.BackgroundWorker
-	Private pnlMessage As System.Windows.Forms.Panel
-	Private lblMessage As System.Windows.Forms.Label
+	Private colHomeScore As New System.Windows.Forms.ColumnHeader()
+	Private colAwayScore As New System.Windows.Forms.ColumnHeader()
+	Private colStatus As New System.Windows.Forms.ColumnHeader()
+	Private lblNoFixtures As New System.Windows.Forms.Label()
+	Private bgwUpdate As New System.ComponentModel.BackgroundWorker()
+	Private pnlMessage As New System.Windows.Forms.Panel()
+	Private lblMessage As New System.Windows.Forms.Label()
 
 	Private Sub InitializeComponent()
-		pnlFixtures = New Panel()
-		lvwFixtures = New ListView()
-		colHome = New ColumnHeader()
-		colHomeScore = New ColumnHeader()
-		colAwayScore = New ColumnHeader()
-		colAway = New ColumnHeader()
-		colDate = New ColumnHeader()
-		colStatus = New ColumnHeader()
-		lblNoFixtures = New Label()
-		pnlMessage = New Panel()
-		lblMessage = New Label()
-		bgwUpdate = New ComponentModel.BackgroundWorker()
 		SuspendLayout()
 		lvwFixtures.Columns.AddRange(New ColumnHeader() {colHome, colHomeScore, colAwayScore, colAway, colDate, colStatus})
 		lvwFixtures.Dock = DockStyle.Fill

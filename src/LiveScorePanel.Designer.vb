@@ -2,17 +2,14 @@
 Partial Class LiveScorePanel
 	Inherits System.Windows.Forms.UserControl
 
-	Private wbrScores As System.Windows.Forms.WebBrowser
-	Private lblStatus As System.Windows.Forms.Label
+	Private wbrScores As New System.Windows.Forms.WebBrowser()
+	Private lblStatus As New System.Windows.Forms.Label()
 	Private tmrRefresh As System.Windows.Forms.Timer
-	Private picLoading As System.Windows.Forms.PictureBox
+	Private picLoading As New System.Windows.Forms.PictureBox()
 	Private components As System.ComponentModel.IContainer
 
 	Private Sub InitializeComponent()
 		Me.components = New ComponentModel.Container()
-		wbrScores = New WebBrowser()
-		lblStatus = New Label()
-		picLoading = New PictureBox()
 		tmrRefresh = New Timer(Me.components)
 		SuspendLayout()
 		wbrScores.Dock = DockStyle.Fill

@@ -2,9 +2,9 @@
 Partial Class MainForm
 	Inherits System.Windows.Forms.Form
 
-	Private fixturesView As FixturesView
-	Private btnRefresh As System.Windows.Forms.Button
-	Private mnuMain As System.Windows.Forms.MenuStrip
+	Private fixturesView As New FixturesView()
+	Private btnRefresh As New System.Windows.Forms.Button()
+	Private mnuMain As New System.Windows.Forms.MenuStrip()
 	Private mnuFile As System.Windows.Forms.ToolStripMenuItem
 	Private mnuExit As System.Windows.Forms.ToolStripMenuItem
 	Private mnuView As System.Windows.Forms.ToolStripMenuItem
@@ -14,29 +14,28 @@ Partial Class MainForm
 	Private mnuSettings As System.Windows.Forms.ToolStripMenuItem
 	Private mnuHelp As System.Windows.Forms.ToolStripMenuItem
 	Private mnuAbout As System.Windows.Forms.ToolStripMenuItem
-	Private mnuSeparator As System.Windows.Forms.ToolStripSeparator
+	Private mnuSeparator As New System.Windows.Forms.ToolStripSeparator()
 	Private mnuRefresh As System.Windows.Forms.ToolStripMenuItem
-	Private picLogo As System.Windows.Forms.PictureBox
-	Private liveScorePanel As LiveScorePanel
+	Private picLogo As New System.Windows.Forms.PictureBox()
+	Private liveScorePanel As New LiveScorePanel()
 	Private tmrUpdate As System.Windows.Forms.Timer
-	Private stsMain As System.Windows.Forms.StatusStrip
-	Private lblStatus As System.Windows.Forms.ToolStripStatusLabel
+	Private stsMain As New System.Windows.Forms.StatusStrip()
+	Private lblStatus As New System.Windows.Forms.ToolStripStatusLabel()
 	Private components As System.ComponentModel.IContainer
-	Private btnFixtures As System.Windows.Forms.Button
+	Private btnFixtures As New System.Windows.Forms.Button()
 	Private nicTray As System.Windows.Forms.NotifyIcon
 	Private mnuAlwaysOnTop As System.Windows.Forms.ToolStripMenuItem
-	Private btnScores As System.Windows.Forms.Button
+	Private btnScores As New System.Windows.Forms.Button()
 	Private cmsTray As System.Windows.Forms.ContextMenuStrip
 	Private cmsRestore As System.Windows.Forms.ToolStripMenuItem
 	Private cmsExit As System.Windows.Forms.ToolStripMenuItem
-	Private btnTable As System.Windows.Forms.Button
+	Private btnTable As New System.Windows.Forms.Button()
 	Private mnuTable As System.Windows.Forms.ToolStripMenuItem
 	Private mnuResults As System.Windows.Forms.ToolStripMenuItem
 
 	Private Sub InitializeComponent()
 		Me.components = New ComponentModel.Container()
 		mnuRefresh = New ToolStripMenuItem("&Refresh", Nothing, AddressOf RefreshNow)
-		mnuSeparator = New ToolStripSeparator()
 		mnuExit = New ToolStripMenuItem("E&xit", Nothing, AddressOf ExitProgram)
 		mnuFile = New ToolStripMenuItem("&File", Nothing, mnuRefresh, mnuSeparator, mnuExit)
 		mnuFixtures = New ToolStripMenuItem("&Fixtures", Nothing, AddressOf ShowFixtures)
@@ -49,16 +48,6 @@ Partial Class MainForm
 		mnuTools = New ToolStripMenuItem("&Tools", Nothing, mnuSettings)
 		mnuAbout = New ToolStripMenuItem("&About...", Nothing, AddressOf mnuAbout_Click)
 		mnuHelp = New ToolStripMenuItem("&Help", Nothing, mnuAbout)
-		mnuMain = New MenuStrip()
-		picLogo = New PictureBox()
-		btnFixtures = New Button()
-		btnScores = New Button()
-		btnTable = New Button()
-		btnRefresh = New Button()
-		fixturesView = New FixturesView()
-		liveScorePanel = New LiveScorePanel()
-		lblStatus = New ToolStripStatusLabel()
-		stsMain = New StatusStrip()
 		tmrUpdate = New Timer(Me.components)
 		cmsRestore = New ToolStripMenuItem("&Restore", Nothing, AddressOf RestoreWindow)
 		cmsExit = New ToolStripMenuItem("E&xit", Nothing, AddressOf ExitProgram)

@@ -2,63 +2,53 @@
 Public NotInheritable Class ProtocolConstants
 
 	' Settings keys: each AppSettings property reads and writes the setting of its own name.
-	Public Const wn As String = NameOf(AppSettings.ScoreUpdateDelay)
-	Public Const wp As String = wn
-	Public Const wr As String = NameOf(AppSettings.UpgradeSettings)
-	Public Const wt As String = wr
-	Public Const wv As String = NameOf(AppSettings.DisplayTrayIcon)
-	Public Const wx As String = wv
-	Public Const wz As String = NameOf(AppSettings.MinimiseToSysTray)
-	Public Const xb As String = wz
-	Public Const xd As String = NameOf(AppSettings.BallonScoreDisplayPrefs)
-	Public Const xf As String = xd
-	Public Const xh As String = NameOf(AppSettings.AlwaysOnTop)
-	Public Const xj As String = xh
-	Public Const xl As String = NameOf(AppSettings.MainWindowBounds)
-	Public Const xn As String = xl
-	Public Const GamertagKey As String = NameOf(AppSettings.Gamertag)
+	Public Const wn = NameOf(AppSettings.ScoreUpdateDelay), wp = wn
+	Public Const wr = NameOf(AppSettings.UpgradeSettings), wt = wr
+	Public Const wv = NameOf(AppSettings.DisplayTrayIcon), wx = wv
+	Public Const wz = NameOf(AppSettings.MinimiseToSysTray), xb = wz
+	Public Const xd = NameOf(AppSettings.BallonScoreDisplayPrefs), xf = xd
+	Public Const xh = NameOf(AppSettings.AlwaysOnTop), xj = xh
+	Public Const xl = NameOf(AppSettings.MainWindowBounds), xn = xl
+	Public Const GamertagKey = NameOf(AppSettings.Gamertag)
 
 	' App.config keys and local names
-	Public Const ServiceUrlKey As String = "ServiceUrl", ScoresPageUrlKey As String = "ScoresPageUrl"
-	Public Const InstancePortKey As String = "InstancePort", MutexName As String = "LiveScores.SingleInstance"
-	Public Const CacheFileName As String = "scores.cache"
+	Public Const ServiceUrlKey = "ServiceUrl", ScoresPageUrlKey = "ScoresPageUrl"
+	Public Const InstancePortKey = "InstancePort", MutexName = "LiveScores.SingleInstance"
+	Public Const CacheFileName = "scores.cache"
 
 	' Transport
-	Public Const RequestMethod As String = "POST", EncodingName As String = "utf-8"
-	Public Const ClientIdHeader As String = "X-Client-Id", ContentTypeHeader As String = "Content-Type"
-	Public Const ContentTypeValue As String = "application/x-deflate-xml"
-	Public Const StatusOk As String = "OK", StatusSessionExpired As String = "SESSION_EXPIRED"
+	Public Const RequestMethod = "POST", EncodingName = "utf-8"
+	Public Const ClientIdHeader = "X-Client-Id", ContentTypeHeader = "Content-Type"
+	Public Const ContentTypeValue = "application/x-deflate-xml"
+	Public Const StatusOk = "OK", StatusSessionExpired = "SESSION_EXPIRED"
 
 	' Elements and attributes of requests and replies
-	Public Const ez As String = "request", StatusElement As String = "status", MessageElement As String = "message"
-	Public Const TitleAttribute As String = "title", ActionAttribute As String = "action"
-	Public Const SignInElement As String = "signin", GamertagElement As String = "gamertag"
-	Public Const FixturesElement As String = "fixtures", ResultsElement As String = "results", TableElement As String = "table"
-	Public Const ScoresElement As String = "scores", MatchElement As String = "match", GameElement As String = "game"
-	Public Const RowElement As String = "row", HomeElement As String = "home", AwayElement As String = "away"
-	Public Const WeekElement As String = "week", ColumnElement As String = "column", DateAttribute As String = "date"
-	Public Const IdAttribute As String = "id", NameAttribute As String = "name", ShortNameAttribute As String = "short"
-	Public Const KickOffAttribute As String = "kickoff", StatusAttribute As String = "status"
-	Public Const HomeScoreAttribute As String = "homeScore", AwayScoreAttribute As String = "awayScore"
-	Public Const PeriodAttribute As String = "period", MinutesAttribute As String = "minutes"
-	Public Const DescriptionAttribute As String = "description", PointsAttribute As String = "points"
+	Public Const ez = "request", StatusElement = "status", MessageElement = "message"
+	Public Const TitleAttribute = "title", ActionAttribute = "action"
+	Public Const SignInElement = "signin", GamertagElement = "gamertag"
+	Public Const FixturesElement = "fixtures", ResultsElement = "results", TableElement = "table"
+	Public Const ScoresElement = "scores", MatchElement = "match", GameElement = "game"
+	Public Const RowElement = "row", HomeElement = "home", AwayElement = "away"
+	Public Const WeekElement = "week", ColumnElement = "column", DateAttribute = "date"
+	Public Const IdAttribute = "id", NameAttribute = "name", ShortNameAttribute = "short"
+	Public Const KickOffAttribute = "kickoff", StatusAttribute = "status"
+	Public Const HomeScoreAttribute = "homeScore", AwayScoreAttribute = "awayScore"
+	Public Const PeriodAttribute = "period", MinutesAttribute = "minutes"
+	Public Const DescriptionAttribute = "description", PointsAttribute = "points"
 
 	' A game's status
-	Public Const GameNotStarted As Integer = 0, GameInPlay As Integer = 1, GameHalfTime As Integer = 2, GameFullTime As Integer = 3
+	Public Const GameNotStarted = 0, GameInPlay = 1, GameHalfTime = 2, GameFullTime = 3
 
 	' Formats and texts shown to the user
-	Public Const DateFormat As String = "dd/MM/yyyy", TimeFormat As String = "HH:mm", DateTimeFormat As String = "yyyy-MM-dd HH:mm"
-	Public Const MinutesFormat As String = "{0}'", HalfTimeText As String = "HT", FullTimeText As String = "FT"
-	Public Const ScoreLineFormat As String = "{0} {1} - {2} {3}", TitleFormat As String = "{0} - {1}"
-	Public Const LoadingText As String = "Loading...", PageLoadedFormat As String = "Loaded at {0:T}"
-	Public Const StatusFormat As String = "Last updated {0:T}"
-	Public Const ValidationFormat As String = "Enter whole seconds from {0} to {1}."
-	Public Const wl As String = "The file name must not be null."
-	Public Const LoginFailedMessage As String = "Sign-in failed."
-	Public Const ReloginFailedMessage As String = "Sign-in with the stored gamertag failed."
-	Public Const EmptyResponseMessage As String = "The score service sent an empty reply."
-	Public Const SessionRenewFailedMessage As String = "The session could not be renewed."
-	Public Const CompressFailedMessage As String = "The request could not be compressed."
-	Public Const DecompressFailedMessage As String = "The reply could not be read."
+	Public Const DateFormat = "dd/MM/yyyy", TimeFormat = "HH:mm", DateTimeFormat = "yyyy-MM-dd HH:mm"
+	Public Const MinutesFormat = "{0}'", HalfTimeText = "HT", FullTimeText = "FT"
+	Public Const ScoreLineFormat = "{0} {1} - {2} {3}", TitleFormat = "{0} - {1}"
+	Public Const LoadingText = "Loading...", PageLoadedFormat = "Loaded at {0:T}"
+	Public Const StatusFormat = "Last updated {0:T}"
+	Public Const ValidationFormat = "Enter whole seconds from {0} to {1}."
+	Public Const wl = "The file name must not be null."
+	Public Const LoginFailedMessage = "Sign-in failed.", ReloginFailedMessage = "Sign-in with the stored gamertag failed."
+	Public Const EmptyResponseMessage = "The score service sent an empty reply.", SessionRenewFailedMessage = "The session could not be renewed."
+	Public Const CompressFailedMessage = "The request could not be compressed.", DecompressFailedMessage = "The reply could not be read."
 
 End Class

@@ -4,7 +4,7 @@ Public Class SettingsDefaults
 	''' <summary>
 	''' Declared as ISettingsStore, so only save can be reached through it.
 	''' </summary>
-	Private Shared _settings As ISettingsStore
+	Private Shared _settings As ISettingsStore = New AppSettings()
 
 	Private Shared ReadOnly validationMessage As String = _
 		String.Format(ProtocolConstants.ValidationFormat, MinScoreUpdateDelay, MaxScoreUpdateDelay)
@@ -45,14 +45,9 @@ Public Class SettingsDefaults
 		DISPLAY_GOALS = 2
 	End Enum
 
-	Public Shared ReadOnly Property Settings() As AppSettings
-		Get
-			If _settings Is Nothing Then
-				_settings = New AppSettings()
-			End If
-			Return DirectCast(_settings, AppSettings)
-		End Get
-	End Property
+	Public Shared Function Settings() As AppSettings
+		Return DirectCast(_settings, AppSettings)
+	End Function
 
 	Public Shared Function GetGamertag() As String
 		Dim gamertag As String = Settings.Gamertag

@@ -3,39 +3,25 @@ Partial Class SettingsForm
 	Inherits System.Windows.Forms.Form
 
 	Private prefsBindingSource As System.Windows.Forms.BindingSource
-	Private txtScoreUpdateDelay As System.Windows.Forms.TextBox
-	Private lblScoreUpdateDelay As System.Windows.Forms.Label
-	Private lblValidScoreDelayValue As System.Windows.Forms.Label
-	Private chkDisplayTrayIcon As System.Windows.Forms.CheckBox
-	Private grpBalloonTipDisplay As System.Windows.Forms.GroupBox
-	Private optBalloonTipScoresOnly As System.Windows.Forms.RadioButton
-	Private optBalloonTipEndOfPeriodScores As System.Windows.Forms.RadioButton
-	Private optBalloonTipDisplayNone As System.Windows.Forms.RadioButton
-	Private btnOK As System.Windows.Forms.Button
-	Private btnCancel As System.Windows.Forms.Button
-	Private chkMinimiseToSysTray As System.Windows.Forms.CheckBox
-	Private grpWindowOptions As System.Windows.Forms.GroupBox
+	Private txtScoreUpdateDelay As New System.Windows.Forms.TextBox()
+	Private lblScoreUpdateDelay As New System.Windows.Forms.Label()
+	Private lblValidScoreDelayValue As New System.Windows.Forms.Label()
+	Private chkDisplayTrayIcon As New System.Windows.Forms.CheckBox()
+	Private grpBalloonTipDisplay As New System.Windows.Forms.GroupBox()
+	Private optBalloonTipScoresOnly As New System.Windows.Forms.RadioButton()
+	Private optBalloonTipEndOfPeriodScores As New System.Windows.Forms.RadioButton()
+	Private optBalloonTipDisplayNone As New System.Windows.Forms.RadioButton()
+	Private btnOK As New System.Windows.Forms.Button()
+	Private btnCancel As New System.Windows.Forms.Button()
+	Private chkMinimiseToSysTray As New System.Windows.Forms.CheckBox()
+	Private grpWindowOptions As New System.Windows.Forms.GroupBox()
 	Private components As System.ComponentModel.IContainer
-	Private rsxHelpProvider As System.Windows.Forms.HelpProvider
-	Private grpApplication As System.Windows.Forms.GroupBox
+	Private rsxHelpProvider As New System.Windows.Forms.HelpProvider()
+	Private grpApplication As New System.Windows.Forms.GroupBox()
 
 	Private Sub InitializeComponent()
 		Me.components = New ComponentModel.Container()
 		prefsBindingSource = New BindingSource(Me.components)
-		grpApplication = New GroupBox()
-		lblScoreUpdateDelay = New Label()
-		txtScoreUpdateDelay = New TextBox()
-		lblValidScoreDelayValue = New Label()
-		chkDisplayTrayIcon = New CheckBox()
-		grpWindowOptions = New GroupBox()
-		chkMinimiseToSysTray = New CheckBox()
-		grpBalloonTipDisplay = New GroupBox()
-		optBalloonTipDisplayNone = New RadioButton()
-		optBalloonTipEndOfPeriodScores = New RadioButton()
-		optBalloonTipScoresOnly = New RadioButton()
-		btnOK = New Button()
-		btnCancel = New Button()
-		rsxHelpProvider = New HelpProvider()
 		SuspendLayout()
 		grpApplication.Controls.AddRange(New Control() {lblScoreUpdateDelay, txtScoreUpdateDelay, lblValidScoreDelayValue, chkDisplayTrayIcon})
 		grpApplication.Bounds = New Rectangle(12, 12, 340, 110)

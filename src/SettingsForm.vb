@@ -6,11 +6,13 @@ Partial Public Class SettingsForm
 		InitializeComponent()
 		_mainForm = mainForm
 		prefsBindingSource.DataSource = SettingsDefaults.Settings
-		Dim prefs As SettingsDefaults.BallonScoreDisplay = SettingsDefaults.Settings.BallonScoreDisplayPrefs
-		optBalloonTipDisplayNone.Checked = prefs = SettingsDefaults.BallonScoreDisplay.DISPLAY_NONE
-		optBalloonTipEndOfPeriodScores.Checked = prefs = SettingsDefaults.BallonScoreDisplay.DISPLAY_END_OF_PERIOD
-		optBalloonTipScoresOnly.Checked = prefs = SettingsDefaults.BallonScoreDisplay.DISPLAY_GOALS
+		BalloonOptions()(SettingsDefaults.Settings.BallonScoreDisplayPrefs).Checked = True
 	End Sub
+
+	' The balloon tip choices, in the order of BallonScoreDisplay.
+	Private Function BalloonOptions() As RadioButton()
+		Return {optBalloonTipDisplayNone, optBalloonTipEndOfPeriodScores, optBalloonTipScoresOnly}
+	End Function
 
 	Private Sub btnOK_Click()
 		lblValidScoreDelayValue.Text = SettingsDefaults.ValidateScoreUpdateDelay(txtScoreUpdateDelay.Text)
@@ -22,13 +24,7 @@ Partial Public Class SettingsForm
 		settings.ScoreUpdateDelay = CInt(txtScoreUpdateDelay.Text)
 		settings.DisplayTrayIcon = chkDisplayTrayIcon.Checked
 		settings.MinimiseToSysTray = chkMinimiseToSysTray.Checked
-		If optBalloonTipScoresOnly.Checked Then
-			settings.BallonScoreDisplayPrefs = SettingsDefaults.BallonScoreDisplay.DISPLAY_GOALS
-		ElseIf optBalloonTipEndOfPeriodScores.Checked Then
-			settings.BallonScoreDisplayPrefs = SettingsDefaults.BallonScoreDisplay.DISPLAY_END_OF_PERIOD
-		Else
-			settings.BallonScoreDisplayPrefs = SettingsDefaults.BallonScoreDisplay.DISPLAY_NONE
-		End If
+		settings.BallonScoreDisplayPrefs = CType(Array.FindIndex(BalloonOptions(), Function(o) o.Checked), SettingsDefaults.BallonScoreDisplay)
 		settings.save()
 		_mainForm.ApplySettings()
 		DialogResult = DialogResult.OK

@@ -3,17 +3,11 @@ Public Class StoreHolder
 	''' <summary>
 	''' Declared as IFileStore, so any implementation, BinaryFileStore among them, can be held here.
 	''' </summary>
-	Private Shared _fileStore As IFileStore
+	Private Shared _fileStore As IFileStore = New BinaryFileStore(Directory.CreateDirectory(Path.Combine( _
+		Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), Application.ProductName)).FullName)
 
-	Public Shared ReadOnly Property FileStore() As IFileStore
-		Get
-			If _fileStore Is Nothing Then
-				Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData), Application.ProductName)
-				Directory.CreateDirectory(folder)
-				_fileStore = New BinaryFileStore(folder)
-			End If
-			Return _fileStore
-		End Get
-	End Property
+	Public Shared Function FileStore() As IFileStore
+		Return _fileStore
+	End Function
 
 End Class

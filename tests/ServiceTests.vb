@@ -2,7 +2,7 @@ Imports System.Xml.Linq
 
 Public Class ServiceTests
 
-	Private Function Send(ByVal request As XmlBuilder) As StatusResponse
+	Private Function Send(ByVal request As XmlBuilder) As Object
 		Return RequestSender.GetInstance().Send(request)
 	End Function
 
@@ -14,7 +14,7 @@ Public Class ServiceTests
 		Dim gamertag As String = SettingsDefaults.GetGamertag()
 		Assert.StartsWith("Player", gamertag)
 		StartService()
-		Assert.Equal(ProtocolConstants.StatusOk, Send(New FixturesXml()).getResponseStatus())
+		Assert.Equal("OK", Send(New FixturesXml()).getResponseStatus())
 		Assert.Equal(gamertag, SettingsDefaults.GetGamertag())
 	End Sub
 
@@ -22,23 +22,23 @@ Public Class ServiceTests
 	Public Sub EachRequestGetsItsReply()
 		Dim data As XElement = TestData()
 		StartService(data)
-		Dim fixtures As FixtureList = DirectCast(Send(New FixturesXml()), FixtureListResponse).GetFixtures()
-		Assert.Equal("Beta Gamma", fixtures.GetFixtures()(0).HomeTeam.TeamName & " " & fixtures.GetFixtures()(0).AwayTeam.TeamName)
-		Assert.Equal(2, fixtures.Count)
-		Assert.Equal("1", DirectCast(Send(New ResultXml()), ResultsResponse).GetResults().GetFixtures().Single().Key)
-		Dim table As ScoreHistory() = DirectCast(Send(New ScoreTableXml()), TableResponse).GetRows()
+		Dim fixtures As FixtureList = Send(New FixturesXml()).GetFixtures()
+		Assert.Equal("Beta Gamma 2", fixtures.GetFixtures()(0).HomeTeam.TeamName & " " & fixtures.GetFixtures()(0).AwayTeam.TeamName & " " & fixtures.Count)
+		Dim results As FixtureRecord() = Send(New ResultXml()).GetResults().GetFixtures()
+		Assert.Equal("1", results.Single().Key)
+		Dim table As ScoreHistory() = Send(New ScoreTableXml()).GetRows()
 		Assert.Equal("Alpha 1 1 0 0 3,Beta 1 0 0 1 0,Gamma 0 0 0 0 0", String.Join(",", table.Select(Function(r) r.TeamName & " " & r.Description & " " & r.Score)))
 		data.<game>(1).@homeScore = "2"
 		data.<game>(2).@status = "1"
 		data.Save(DataFile)
 		Dim scores As New FixtureXml()
 		scores.Scores = GameState.GetGames(True)
-		Dim altered As ScoreCache = DirectCast(Send(scores), ScoreUpdateResponse).GetScores()
-		Assert.Equal(GameState.GameChanges.ScoreChanged, DirectCast(altered.Cast(Of GameState).Single(), GameState).Changes)
+		Dim altered As ScoreCache = Send(scores).GetScores()
+		Assert.Equal(GameState.GameChanges.ScoreChanged, altered.Cast(Of GameState).Single().Changes)
 		Dim match As New MatchXml()
 		match.Fixtures = fixtures
-		Dim changed As FixtureRecord = DirectCast(Send(match), FixtureUpdateResponse).GetMatchWeek().GetFixtures().Single()
-		Assert.Equal(GameState.GameChanges.StatusChanged, changed.Game.Changes)
+		Dim changed As FixtureRecord() = Send(match).GetMatchWeek().GetFixtures()
+		Assert.Equal(GameState.GameChanges.StatusChanged, changed.Single().Game.Changes)
 	End Sub
 
 	<Fact>
@@ -52,8 +52,8 @@ Public Class ServiceTests
 		StartService()
 		Send(New FixturesXml())
 		StartService(keepSession:=True)
-		Assert.Equal(ProtocolConstants.StatusSessionExpired, Send(New FixturesXml()).getResponseStatus())
-		Assert.Equal(ProtocolConstants.StatusOk, Send(New FixturesXml()).getResponseStatus())
+		Assert.Equal("SESSION_EXPIRED", Send(New FixturesXml()).getResponseStatus())
+		Assert.Equal("OK", Send(New FixturesXml()).getResponseStatus())
 	End Sub
 
 	<Fact>

@@ -19,12 +19,12 @@ Public Class StoreAndSettingsTests
 		settings.MinimiseToSysTray = False
 		settings.BallonScoreDisplayPrefs = SettingsDefaults.BallonScoreDisplay.DISPLAY_GOALS
 		settings.AlwaysOnTop = True
-		settings.MainWindowBounds = New Rectangle(1, 2, 300, 400)
+		settings.MainWindowBounds = New Rectangle(10, 20, 600, 400)
 		settings.Gamertag = "Kept"
 		settings.save()
-		Dim reread As New AppSettings()
-		Assert.Equal("45 False False False DISPLAY_GOALS True {X=1,Y=2,Width=300,Height=400} Kept", String.Join(" ", reread.ScoreUpdateDelay, reread.UpgradeSettings,
-			reread.DisplayTrayIcon, reread.MinimiseToSysTray, reread.BallonScoreDisplayPrefs, reread.AlwaysOnTop, reread.MainWindowBounds, reread.Gamertag))
+		settings = New AppSettings()
+		Assert.Equal("45 False False False DISPLAY_GOALS True {X=10,Y=20,Width=600,Height=400} Kept", String.Join(" ", settings.ScoreUpdateDelay, settings.UpgradeSettings,
+			settings.DisplayTrayIcon, settings.MinimiseToSysTray, settings.BallonScoreDisplayPrefs, settings.AlwaysOnTop, settings.MainWindowBounds, settings.Gamertag))
 	End Sub
 
 End Class

@@ -25,9 +25,9 @@ Public Class WindowTests
 		Assert.Equal("Alpha,Beta,Gamma", String.Join(",", Rows(form).Select(Function(r) r.Text)))
 		Field(form, "btnScores").PerformClick()
 		Assert.True(Field(form, "liveScorePanel").Visible And Field(Field(form, "liveScorePanel"), "tmrRefresh").Enabled)
+		Dim onTop As Boolean = form.TopMost
 		Field(form, "mnuAlwaysOnTop").PerformClick()
-		Assert.True(form.TopMost And New AppSettings().AlwaysOnTop)
-		Field(form, "mnuAlwaysOnTop").PerformClick()
+		Assert.Equal(Not onTop, form.TopMost And Field(form, "mnuAlwaysOnTop").Checked And New AppSettings().AlwaysOnTop)
 		form.WindowState = FormWindowState.Minimized
 		WaitFor(Function() Not form.Visible)
 		Assert.False(form.Visible)

@@ -313,26 +313,23 @@ Namespace java.util
 		End Function
 
 		Public Function elements() As Enumeration
-			Return New ValueEnumeration(New System.Collections.ArrayList(_table.Values))
+			Return New ValueEnumeration(_table.Values)
 		End Function
 
 		Private Class ValueEnumeration
+			Inherits System.Collections.Queue
 			Implements Enumeration
 
-			Private ReadOnly _values As System.Collections.ArrayList
-			Private _index As Integer
-
-			Public Sub New(ByVal values As System.Collections.ArrayList)
-				_values = values
+			Public Sub New(ByVal values As System.Collections.ICollection)
+				MyBase.New(values)
 			End Sub
 
 			Public Function hasMoreElements() As Boolean Implements Enumeration.hasMoreElements
-				Return _index < _values.Count
+				Return Count > 0
 			End Function
 
 			Public Function nextElement() As Object Implements Enumeration.nextElement
-				_index += 1
-				Return _values(_index - 1)
+				Return Dequeue()
 			End Function
 
 		End Class
@@ -363,10 +360,6 @@ Namespace java.util
 
 		Friend Shared ReadOnly Epoch As New System.DateTime(1970, 1, 1, 0, 0, 0, System.DateTimeKind.Utc)
 		Private ReadOnly _time As Long
-
-		Public Sub New()
-			Me.New(CLng((System.DateTime.UtcNow - Epoch).TotalMilliseconds))
-		End Sub
 
 		Public Sub New(ByVal time As Long)
 			_time = time
