@@ -11,27 +11,17 @@ Partial Class AboutForm
 
 	Private Sub InitializeComponent()
 		SuspendLayout()
-		picLogo.BorderStyle = BorderStyle.FixedSingle
-		picLogo.Location = New Point(12, 12)
-		picLogo.Size = New Size(64, 64)
-		lblTitle.AutoSize = True
+		picLogo.Bounds = New Rectangle(12, 12, 64, 64)
 		lblTitle.Font = New Font(Font, FontStyle.Bold)
-		lblTitle.Location = New Point(90, 12)
-		lblVersion.AutoSize = True
-		lblVersion.Location = New Point(90, 36)
-		lblDescription.Location = New Point(90, 60)
-		lblDescription.Size = New Size(270, 60)
+		lblTitle.Bounds = New Rectangle(90, 12, 270, 20)
+		lblVersion.Bounds = New Rectangle(90, 36, 270, 20)
+		lblDescription.Bounds = New Rectangle(90, 60, 270, 60)
 		btnOK.DialogResult = DialogResult.OK
 		btnOK.Location = New Point(285, 130)
 		btnOK.Text = "OK"
 		AcceptButton = btnOK
 		ClientSize = New Size(372, 165)
-		Controls.Add(picLogo)
-		Controls.Add(lblTitle)
-		Controls.Add(lblVersion)
-		Controls.Add(lblDescription)
-		Controls.Add(btnOK)
-		FormBorderStyle = FormBorderStyle.FixedDialog
+		Controls.AddRange(New Control() {picLogo, lblTitle, lblVersion, lblDescription, btnOK})
 		AddHandler Load, AddressOf AboutForm_Load
 		ResumeLayout(False)
 		PerformLayout()

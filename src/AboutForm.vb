@@ -2,7 +2,6 @@ Partial Public Class AboutForm
 
 	Private Sub AboutForm_Load()
 		Dim info As New ApplicationServices.AssemblyInfo(GetType(AboutForm).Assembly)
-		Text = "About " & info.Title
 		lblTitle.Text = info.Title
 		lblVersion.Text = "Version " & info.Version.ToString()
 		lblDescription.Text = info.Description

@@ -21,9 +21,6 @@ Public Class FixtureUpdateResponse
 	Public Sub New(ByVal responseXml As String)
 		MyBase.New(responseXml)
 		_matchWeekElement = GetPayload(ProtocolConstants.MatchElement)
-		If _matchWeekElement IsNot Nothing Then
-			_matchWeekNumber = XmlConvert.ToInt32(_matchWeekElement.GetAttribute(ProtocolConstants.WeekElement))
-		End If
 		_matchWeek = FixtureList.FromElement(_matchWeekElement)
 		_hasAlteredGames = _matchWeek.Count > 0
 	End Sub

@@ -18,15 +18,15 @@ Partial Class MainForm
 	Private mnuRefresh As System.Windows.Forms.ToolStripMenuItem
 	Private picLogo As New System.Windows.Forms.PictureBox()
 	Private liveScorePanel As New LiveScorePanel()
-	Private tmrUpdate As System.Windows.Forms.Timer
+	Private tmrUpdate As New System.Windows.Forms.Timer()
 	Private stsMain As New System.Windows.Forms.StatusStrip()
 	Private lblStatus As New System.Windows.Forms.ToolStripStatusLabel()
 	Private components As System.ComponentModel.IContainer
 	Private btnFixtures As New System.Windows.Forms.Button()
-	Private nicTray As System.Windows.Forms.NotifyIcon
+	Private nicTray As New System.Windows.Forms.NotifyIcon()
 	Private mnuAlwaysOnTop As System.Windows.Forms.ToolStripMenuItem
 	Private btnScores As New System.Windows.Forms.Button()
-	Private cmsTray As System.Windows.Forms.ContextMenuStrip
+	Private cmsTray As New System.Windows.Forms.ContextMenuStrip()
 	Private cmsRestore As System.Windows.Forms.ToolStripMenuItem
 	Private cmsExit As System.Windows.Forms.ToolStripMenuItem
 	Private btnTable As New System.Windows.Forms.Button()
@@ -34,7 +34,6 @@ Partial Class MainForm
 	Private mnuResults As System.Windows.Forms.ToolStripMenuItem
 
 	Private Sub InitializeComponent()
-		Me.components = New ComponentModel.Container()
 		mnuRefresh = New ToolStripMenuItem("&Refresh", Nothing, AddressOf RefreshNow)
 		mnuExit = New ToolStripMenuItem("E&xit", Nothing, AddressOf ExitProgram)
 		mnuFile = New ToolStripMenuItem("&File", Nothing, mnuRefresh, mnuSeparator, mnuExit)
@@ -48,19 +47,14 @@ Partial Class MainForm
 		mnuTools = New ToolStripMenuItem("&Tools", Nothing, mnuSettings)
 		mnuAbout = New ToolStripMenuItem("&About...", Nothing, AddressOf mnuAbout_Click)
 		mnuHelp = New ToolStripMenuItem("&Help", Nothing, mnuAbout)
-		tmrUpdate = New Timer(Me.components)
 		cmsRestore = New ToolStripMenuItem("&Restore", Nothing, AddressOf RestoreWindow)
 		cmsExit = New ToolStripMenuItem("E&xit", Nothing, AddressOf ExitProgram)
-		cmsTray = New ContextMenuStrip(Me.components)
-		nicTray = New NotifyIcon(Me.components)
 		SuspendLayout()
 		mnuMain.Items.AddRange(New ToolStripItem() {mnuFile, mnuView, mnuTools, mnuHelp})
 		mnuRefresh.ShortcutKeys = Keys.F5
 		mnuAlwaysOnTop.CheckOnClick = True
-		' picLogo is a blank placeholder
 		picLogo.BorderStyle = BorderStyle.FixedSingle
-		picLogo.Location = New Point(8, 30)
-		picLogo.Size = New Size(40, 40)
+		picLogo.Bounds = New Rectangle(8, 30, 40, 40)
 		btnFixtures.Location = New Point(60, 38)
 		btnFixtures.Text = "&Fixtures"
 		btnScores.Location = New Point(140, 38)
@@ -70,7 +64,6 @@ Partial Class MainForm
 		btnRefresh.Anchor = AnchorStyles.Top Or AnchorStyles.Right
 		btnRefresh.Location = New Point(557, 38)
 		btnRefresh.Text = "&Refresh"
-		' fixturesView and liveScorePanel share the space below the buttons
 		fixturesView.Anchor = AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right
 		fixturesView.Bounds = New Rectangle(0, 78, 640, 380)
 		liveScorePanel.Anchor = fixturesView.Anchor

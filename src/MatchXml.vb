@@ -20,12 +20,6 @@ Partial Public Class MatchXml
 
 	Protected Overrides Sub WriteBody(ByVal writer As XmlWriter)
 		writer.WriteAttributeString(ProtocolConstants.IdAttribute, XmlConvert.ToString(MatchId))
-		If MatchName IsNot Nothing Then
-			writer.WriteAttributeString(ProtocolConstants.NameAttribute, MatchName)
-		End If
-		If MatchDate IsNot Nothing Then
-			writer.WriteAttributeString(ProtocolConstants.DateAttribute, XmlConvert.ToString(MatchDate.getTime()))
-		End If
 		If Fixtures IsNot Nothing Then
 			For Each fixture As FixtureRecord In Fixtures
 				writer.WriteStartElement(ProtocolConstants.GameElement)

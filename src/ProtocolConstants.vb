@@ -17,7 +17,7 @@ Public NotInheritable Class ProtocolConstants
 	Public Const CacheFileName = "scores.cache"
 
 	' Transport
-	Public Const RequestMethod = "POST", EncodingName = "utf-8"
+	Public Const RequestMethod = "POST"
 	Public Const ClientIdHeader = "X-Client-Id", ContentTypeHeader = "Content-Type"
 	Public Const ContentTypeValue = "application/x-deflate-xml"
 	Public Const StatusOk = "OK", StatusSessionExpired = "SESSION_EXPIRED"
@@ -29,7 +29,7 @@ Public NotInheritable Class ProtocolConstants
 	Public Const FixturesElement = "fixtures", ResultsElement = "results", TableElement = "table"
 	Public Const ScoresElement = "scores", MatchElement = "match", GameElement = "game"
 	Public Const RowElement = "row", HomeElement = "home", AwayElement = "away"
-	Public Const WeekElement = "week", ColumnElement = "column", DateAttribute = "date"
+	Public Const WeekElement = "week", ColumnElement = "column"
 	Public Const IdAttribute = "id", NameAttribute = "name", ShortNameAttribute = "short"
 	Public Const KickOffAttribute = "kickoff", StatusAttribute = "status"
 	Public Const HomeScoreAttribute = "homeScore", AwayScoreAttribute = "awayScore"

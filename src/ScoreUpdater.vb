@@ -42,9 +42,7 @@ Public Class ScoreUpdater
 				Try
 					Select Case index
 						Case UpdateEvent.UPDATE_ACTIVE_GAME_SCORES_EVENT_INDEX
-							' Every LongDelay-th update asks for the scores of every game, not just those in play.
-							_updateCount += 1
-							UpdateScores(_updateCount Mod LongDelay <> 0)
+							UpdateScores(True)
 						Case UpdateEvent.UPDATE_ALL_SCORES_EVENT_INDEX
 							UpdateScores(False)
 						Case UpdateEvent.UPDATE_GAMES_EVENT_INDEX

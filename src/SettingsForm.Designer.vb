@@ -2,7 +2,7 @@
 Partial Class SettingsForm
 	Inherits System.Windows.Forms.Form
 
-	Private prefsBindingSource As System.Windows.Forms.BindingSource
+	Private prefsBindingSource As New System.Windows.Forms.BindingSource()
 	Private txtScoreUpdateDelay As New System.Windows.Forms.TextBox()
 	Private lblScoreUpdateDelay As New System.Windows.Forms.Label()
 	Private lblValidScoreDelayValue As New System.Windows.Forms.Label()
@@ -20,8 +20,6 @@ Partial Class SettingsForm
 	Private grpApplication As New System.Windows.Forms.GroupBox()
 
 	Private Sub InitializeComponent()
-		Me.components = New ComponentModel.Container()
-		prefsBindingSource = New BindingSource(Me.components)
 		SuspendLayout()
 		grpApplication.Controls.AddRange(New Control() {lblScoreUpdateDelay, txtScoreUpdateDelay, lblValidScoreDelayValue, chkDisplayTrayIcon})
 		grpApplication.Bounds = New Rectangle(12, 12, 340, 110)

@@ -3,16 +3,14 @@ Imports System.Xml
 
 Public MustInherit Partial Class XmlBuilder
 
-	Private Shared ReadOnly _encodingName As String = ProtocolConstants.EncodingName
+	Private Shared ReadOnly _encodingName As String
 	Private _builder As StringBuilder
 	Private _writer As XmlWriter
 	Private _settings As XmlWriterSettings
 
 	Protected Sub New()
 		_builder = New StringBuilder()
-		' The body is sent in this encoding, so the text carries no declaration of its own.
 		_settings = New XmlWriterSettings()
-		_settings.Encoding = Encoding.GetEncoding(_encodingName)
 		_settings.OmitXmlDeclaration = True
 	End Sub
 

@@ -8,8 +8,8 @@ Imports System.Xml.Linq
 Public Module Harness
 
 	Public ReadOnly DataFile As String = Path.GetTempFileName()
-	Private _server As ScoreServer
 	Private ReadOnly _port As Integer = FreePort()
+	Private _server As ScoreServer
 
 	Public Function TestData() As XElement
 		Return <data week="2"><team id="1" short="A" name="Alpha"/><team id="2" short="B" name="Beta"/><team id="3" short="C" name="Gamma"/>
@@ -21,22 +21,25 @@ Public Module Harness
 	' A restarted stand-in knows no client: the program signs in first, as after its own start, unless
 	' keepSession leaves it to find its session expired.
 	Public Sub StartService(Optional ByVal data As XElement = Nothing, Optional ByVal keepSession As Boolean = False)
-		StopService()
+		_server?.Stop()
 		Call If(data, TestData()).Save(DataFile)
 		_server = New ScoreServer(_port, DataFile)
 		_server.Start()
-		Dim sender As RequestSender = RequestSender.GetInstance()
-		sender.GetType().GetField("serviceUrl", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(sender, New java.net.URL("http://localhost:" & _port & "/"))
-		sender.GetType().GetField("loggedIn", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(sender, keepSession)
+		SetField(RequestSender.GetInstance(), "serviceUrl", New java.net.URL("http://localhost:" & _port & "/"))
+		SetField(RequestSender.GetInstance(), "loggedIn", keepSession)
 	End Sub
 
 	Public Sub StopService()
-		_server?.Stop()
+		_server.Stop()
 	End Sub
 
 	Public Function Field(ByVal owner As Object, ByVal name As String) As Object
 		Return owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(owner)
 	End Function
+
+	Private Sub SetField(ByVal owner As Object, ByVal name As String, ByVal value As Object)
+		owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(owner, value)
+	End Sub
 
 	' The main window as Sub Main shows it.
 	Public Function ShowMainForm() As MainForm

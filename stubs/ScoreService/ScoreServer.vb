@@ -78,14 +78,11 @@ Public Class ScoreServer
 			Case "table"
 				reply.Add(<table><%= From t In data.<team> Let row = TableRow(t, games) Order By CInt(row.@points) Descending, t.@name Select row %></table>)
 			Case "scores"
-				Dim asked As New HashSet(Of String)(From g In request.<game> Select g.@id)
-				reply.Add(<scores><%= From g In games Where asked.Contains(g.@id) Select Game(data, g) %></scores>)
+				reply.Add(<scores><%= From g In games Where request.<game>.Any(Function(k) k.@id = g.@id) Select Game(data, g) %></scores>)
 			Case "match"
 				' The match week's games whose status differs from the one the request knows.
-				week = If(request.@id = "0", data.@week, request.@id)
-				Dim known As Dictionary(Of String, String) = request.<game>.ToDictionary(Function(g) g.@id, Function(g) g.@status)
-				reply.Add(<match week=<%= week %>><%= From g In games Where g.@week = week AndAlso
-					Not (known.ContainsKey(g.@id) AndAlso known(g.@id) = g.@status) Select Game(data, g) %></match>)
+				reply.Add(<match><%= From g In games Where g.@week = week AndAlso
+					Not request.<game>.Any(Function(k) k.@id = g.@id AndAlso k.@status = g.@status) Select Game(data, g) %></match>)
 		End Select
 		Return reply
 	End Function
