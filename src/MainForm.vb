@@ -106,7 +106,6 @@ Partial Public Class MainForm
 			Return
 		End If
 		fixturesView.UpdateScores(alteredScores)
-		' Balloon tips tell of goals, or of the end of a period (a period or status change), or of nothing.
 		Dim wanted As GameState.GameChanges = GameState.GameChanges.NoChange
 		Select Case SettingsDefaults.Settings.BallonScoreDisplayPrefs
 			Case SettingsDefaults.BallonScoreDisplay.DISPLAY_GOALS
@@ -131,15 +130,11 @@ Partial Public Class MainForm
 	End Sub
 
 	Private Sub mnuSettings_Click()
-		Using settingsForm As New SettingsForm(Me)
-			settingsForm.ShowDialog(Me)
-		End Using
+		Call New SettingsForm(Me).ShowDialog(Me)
 	End Sub
 
 	Private Sub mnuAbout_Click()
-		Using aboutForm As New AboutForm()
-			aboutForm.ShowDialog(Me)
-		End Using
+		Call New AboutForm().ShowDialog(Me)
 	End Sub
 
 	Private Sub MainForm_Resize()
@@ -165,9 +160,7 @@ Partial Public Class MainForm
 		BeginInvoke(New MethodInvoker(AddressOf Close))
 	End Sub
 
-	Private Sub MainForm_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs)
-		_isClosing = True
-		tmrUpdate.Stop()
+	Private Sub MainForm_FormClosing()
 		_updateEvents(ScoreUpdater.UpdateEvent.APPLICATION_EXITING_INDEX).Set()
 		_shutdownWait.Unregister(Nothing)
 		Dim settings As AppSettings = SettingsDefaults.Settings

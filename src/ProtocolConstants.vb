@@ -11,18 +11,15 @@ Public NotInheritable Class ProtocolConstants
 	Public Const xl = NameOf(AppSettings.MainWindowBounds), xn = xl
 	Public Const GamertagKey = NameOf(AppSettings.Gamertag)
 
-	' App.config keys and local names
 	Public Const ServiceUrlKey = "ServiceUrl", ScoresPageUrlKey = "ScoresPageUrl"
 	Public Const InstancePortKey = "InstancePort", MutexName = "LiveScores.SingleInstance"
 	Public Const CacheFileName = "scores.cache"
 
-	' Transport
 	Public Const RequestMethod = "POST"
 	Public Const ClientIdHeader = "X-Client-Id", ContentTypeHeader = "Content-Type"
 	Public Const ContentTypeValue = "application/x-deflate-xml"
 	Public Const StatusOk = "OK", StatusSessionExpired = "SESSION_EXPIRED"
 
-	' Elements and attributes of requests and replies
 	Public Const ez = "request", StatusElement = "status", MessageElement = "message"
 	Public Const TitleAttribute = "title", ActionAttribute = "action"
 	Public Const SignInElement = "signin", GamertagElement = "gamertag"
@@ -36,10 +33,8 @@ Public NotInheritable Class ProtocolConstants
 	Public Const PeriodAttribute = "period", MinutesAttribute = "minutes"
 	Public Const DescriptionAttribute = "description", PointsAttribute = "points"
 
-	' A game's status
 	Public Const GameNotStarted = 0, GameInPlay = 1, GameHalfTime = 2, GameFullTime = 3
 
-	' Formats and texts shown to the user
 	Public Const DateFormat = "dd/MM/yyyy", TimeFormat = "HH:mm", DateTimeFormat = "yyyy-MM-dd HH:mm"
 	Public Const MinutesFormat = "{0}'", HalfTimeText = "HT", FullTimeText = "FT"
 	Public Const ScoreLineFormat = "{0} {1} - {2} {3}", TitleFormat = "{0} - {1}"

@@ -18,8 +18,7 @@ Public Module Harness
 				   <game id="3" week="2" kickoff="2026-12-13 15:00" home="C" away="A" homeScore="0" awayScore="0" period="0" minutes="0" status="0"/></data>
 	End Function
 
-	' A restarted stand-in knows no client: the program signs in first, as after its own start, unless
-	' keepSession leaves it to find its session expired.
+	' A restarted stand-in knows no client: the program signs in first, unless keepSession is set.
 	Public Sub StartService(Optional ByVal data As XElement = Nothing, Optional ByVal keepSession As Boolean = False)
 		_server?.Stop()
 		Call If(data, TestData()).Save(DataFile)
@@ -57,6 +56,7 @@ Public Module Harness
 		While Not condition() AndAlso DateTime.Now < timeout
 			Application.DoEvents()
 		End While
+		Assert.True(condition())
 	End Sub
 
 	Private Function FreePort() As Integer

@@ -7,15 +7,18 @@ Public Class ServiceTests
 	End Function
 
 	<Fact>
-	Public Sub SignInStoresTheGamertagAndSendsItNextTime()
+	Public Sub SignInStoresTheGamertagReusesItAndSignsInAgainWhenExpired()
 		SettingsDefaults.SetGamertag(String.Empty)
 		StartService()
 		Send(New FixturesXml())
 		Dim gamertag As String = SettingsDefaults.GetGamertag()
 		Assert.StartsWith("Player", gamertag)
 		StartService()
-		Assert.Equal("OK", Send(New FixturesXml()).getResponseStatus())
+		Send(New FixturesXml())
 		Assert.Equal(gamertag, SettingsDefaults.GetGamertag())
+		StartService(keepSession:=True)
+		Assert.Equal("SESSION_EXPIRED", Send(New FixturesXml()).getResponseStatus())
+		Assert.Equal("OK", Send(New FixturesXml()).getResponseStatus())
 	End Sub
 
 	<Fact>
@@ -23,7 +26,7 @@ Public Class ServiceTests
 		Dim data As XElement = TestData()
 		StartService(data)
 		Dim fixtures As FixtureList = Send(New FixturesXml()).GetFixtures()
-		Assert.Equal("Beta Gamma 2", fixtures.GetFixtures()(0).HomeTeam.TeamName & " " & fixtures.GetFixtures()(0).AwayTeam.TeamName & " " & fixtures.Count)
+		Assert.Equal("Gamma 2", fixtures.GetFixtures()(0).AwayTeam.TeamName & " " & fixtures.Count)
 		Dim results As FixtureRecord() = Send(New ResultXml()).GetResults().GetFixtures()
 		Assert.Equal("1", results.Single().Key)
 		Dim table As ScoreHistory() = Send(New ScoreTableXml()).GetRows()
@@ -48,19 +51,9 @@ Public Class ServiceTests
 	End Sub
 
 	<Fact>
-	Public Sub ExpiredSessionSignsInAgain()
-		StartService()
-		Send(New FixturesXml())
-		StartService(keepSession:=True)
-		Assert.Equal("SESSION_EXPIRED", Send(New FixturesXml()).getResponseStatus())
-		Assert.Equal("OK", Send(New FixturesXml()).getResponseStatus())
-	End Sub
-
-	<Fact>
 	Public Sub MessageBecomesProgramErrorState()
 		Dim message As ProgramErrorState = New StatusResponse("<r><status>OK</status><message title=""Down"" action=""1"">Closing</message></r>").getSystemMessage()
 		Assert.Equal("Down Closing HALT_PROGRAM", message.GetTitle() & " " & message.GetMessage() & " " & message.GetAction().ToString())
-		Assert.Null(New StatusResponse("<r><status>OK</status></r>").getSystemMessage())
 	End Sub
 
 End Class

@@ -30,10 +30,8 @@ Public Class WindowTests
 		Assert.Equal(Not onTop, form.TopMost And Field(form, "mnuAlwaysOnTop").Checked And New AppSettings().AlwaysOnTop)
 		form.WindowState = FormWindowState.Minimized
 		WaitFor(Function() Not form.Visible)
-		Assert.False(form.Visible)
 		Field(form, "cmsRestore").PerformClick()
 		WaitFor(Function() form.Visible)
-		Assert.True(form.Visible)
 		form.Bounds = New Rectangle(10, 20, 600, 400)
 		Field(form, "mnuExit").PerformClick()
 		WaitFor(Function() form.IsDisposed)
@@ -60,13 +58,13 @@ Public Class WindowTests
 		data.Save(DataFile)
 		Field(form, "btnRefresh").PerformClick()
 		WaitFor(Function() Rows(form)(0).BackColor = Color.Gold)
-		Assert.Equal("2 Gold", Rows(form)(0).SubItems(1).Text & " " & Rows(form)(0).BackColor.Name)
+		Assert.Equal("2", Rows(form)(0).SubItems(1).Text)
 		Assert.Equal(balloon, Field(form, "nicTray").BalloonTipText)
 		form.Close()
 	End Sub
 
 	<Fact>
-	Public Sub SettingsRefuseABadDelayCancelAndSaveOnOk()
+	Public Sub SettingsRefuseABadDelayCancelOrSaveAndAboutShowsTheAssembly()
 		Dim form As New MainForm()
 		Dim settingsForm As New SettingsForm(form)
 		settingsForm.Show()
@@ -81,10 +79,6 @@ Public Class WindowTests
 		Field(settingsForm, "optBalloonTipDisplayNone").Checked = True
 		Field(settingsForm, "btnOK").PerformClick()
 		Assert.Equal("20 DISPLAY_NONE 20000", String.Join(" ", New AppSettings().ScoreUpdateDelay, New AppSettings().BallonScoreDisplayPrefs, Field(form, "tmrUpdate").Interval))
-	End Sub
-
-	<Fact>
-	Public Sub AboutShowsTitleAndVersion()
 		Dim about As New AboutForm()
 		about.Show()
 		Assert.Equal("Live Scores Version 1.0.0.0", Field(about, "lblTitle").Text & " " & Field(about, "lblVersion").Text)

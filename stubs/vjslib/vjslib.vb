@@ -104,7 +104,7 @@ Namespace java.io
 		Inherits InputStream
 
 		Public Sub New(ByVal input As InputStream)
-			MyBase.New(New BufferedStream(input.BaseStream))
+			MyBase.New(input.BaseStream)
 		End Sub
 
 	End Class
@@ -113,7 +113,7 @@ Namespace java.io
 		Inherits OutputStream
 
 		Public Sub New(ByVal output As OutputStream)
-			MyBase.New(New BufferedStream(output.BaseStream))
+			MyBase.New(output.BaseStream)
 		End Sub
 
 	End Class
@@ -138,7 +138,6 @@ Namespace java.io
 			Return CType(CObj(DirectCast(BaseStream, MemoryStream).ToArray()), SByte())
 		End Function
 
-		' The bytes in the platform's default charset.
 		Public Overrides Function ToString() As String
 			Return System.Text.Encoding.Default.GetString(DirectCast(BaseStream, MemoryStream).ToArray())
 		End Function
@@ -163,7 +162,6 @@ Namespace java.net
 
 	End Class
 
-	' The request goes out when its output stream closes.
 	Public Class HttpURLConnection
 
 		Private ReadOnly _request As HttpWebRequest
@@ -173,8 +171,7 @@ Namespace java.net
 			_request = request
 		End Sub
 
-		' HttpWebRequest bypasses caches, never asks the user, always reads the reply, writes a body
-		' when asked for its stream and connects when it sends: these five have nothing to set.
+		' HttpWebRequest bypasses caches and does the rest of these five by itself.
 		Public Sub setUseCaches(ByVal useCaches As Boolean)
 		End Sub
 
@@ -355,19 +352,13 @@ Namespace java.util
 
 	End Class
 
-	' A moment as milliseconds since 1 January 1970 UTC.
 	Public Class [Date]
 
-		Friend Shared ReadOnly Epoch As New System.DateTime(1970, 1, 1, 0, 0, 0, System.DateTimeKind.Utc)
-		Private ReadOnly _time As Long
+		Friend ReadOnly Moment As System.DateTime
 
-		Public Sub New(ByVal time As Long)
-			_time = time
+		Friend Sub New(ByVal moment As System.DateTime)
+			Me.Moment = moment
 		End Sub
-
-		Public Function getTime() As Long
-			Return _time
-		End Function
 
 	End Class
 
@@ -375,7 +366,7 @@ End Namespace
 
 Namespace java.text
 
-	' In local time, for patterns whose letters (y M d H m s) mean the same to .NET's date formats.
+	' For patterns whose letters (y M d H m) mean the same to .NET's date formats.
 	Public Class SimpleDateFormat
 
 		Private ReadOnly _pattern As String
@@ -385,12 +376,11 @@ Namespace java.text
 		End Sub
 
 		Public Function format(ByVal d As java.util.Date) As String
-			Return java.util.Date.Epoch.AddMilliseconds(d.getTime()).ToLocalTime().ToString(_pattern, Globalization.CultureInfo.InvariantCulture)
+			Return d.Moment.ToString(_pattern, Globalization.CultureInfo.InvariantCulture)
 		End Function
 
 		Public Function parse(ByVal source As String) As java.util.Date
-			Dim moment As System.DateTime = System.DateTime.ParseExact(source, _pattern, Globalization.CultureInfo.InvariantCulture)
-			Return New java.util.Date(CLng((moment.ToUniversalTime() - java.util.Date.Epoch).TotalMilliseconds))
+			Return New java.util.Date(System.DateTime.ParseExact(source, _pattern, Globalization.CultureInfo.InvariantCulture))
 		End Function
 
 	End Class
