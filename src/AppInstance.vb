@@ -20,7 +20,7 @@ Public Class AppInstance
 			If Not createdNew Then
 				Return
 			End If
-			ShutdownEvent = New System.Threading.EventWaitHandle(False, System.Threading.EventResetMode.ManualReset)
+			ShutdownEvent = New System.Threading.ManualResetEvent(False)
 			Dim settings As AppSettings = SettingsDefaults.Settings
 			If settings.UpgradeSettings Then
 				settings.Upgrade()
@@ -29,7 +29,6 @@ Public Class AppInstance
 			End If
 			Application.EnableVisualStyles()
 			Application.Run(New MainForm())
-			instancePort.Stop()
 		End Using
 	End Sub
 

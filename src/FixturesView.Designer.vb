@@ -24,9 +24,7 @@ Partial Class FixturesView
 		lvwFixtures.View = View.Details
 		colHome.Text = "Home"
 		colHome.Width = 170
-		colHomeScore.TextAlign = HorizontalAlignment.Center
 		colHomeScore.Width = 45
-		colAwayScore.TextAlign = HorizontalAlignment.Center
 		colAwayScore.Width = 45
 		colAway.Text = "Away"
 		colAway.Width = 170
@@ -35,7 +33,6 @@ Partial Class FixturesView
 		colStatus.Text = "Status"
 		colStatus.Width = 70
 		lblNoFixtures.AutoSize = True
-		lblNoFixtures.BackColor = SystemColors.Window
 		lblNoFixtures.Location = New Point(20, 40)
 		lblNoFixtures.Text = "There are no games in this match week."
 		lblNoFixtures.Visible = False
@@ -48,8 +45,6 @@ Partial Class FixturesView
 		pnlMessage.Height = 28
 		pnlMessage.Visible = False
 		lblMessage.Dock = DockStyle.Fill
-		lblMessage.ForeColor = SystemColors.InfoText
-		lblMessage.TextAlign = ContentAlignment.MiddleLeft
 		Controls.Add(pnlFixtures)
 		Controls.Add(pnlMessage)
 		Size = New Size(640, 380)

@@ -47,7 +47,6 @@ Public Class GameState
 		game._status = status
 		game._minutes = ReadNumber(element, ProtocolConstants.MinutesAttribute)
 		game._isActive = status = ProtocolConstants.GameInPlay OrElse status = ProtocolConstants.GameHalfTime
-		game._isFinished = status = ProtocolConstants.GameFullTime
 		game._changes = changes
 		Return game
 	End Function

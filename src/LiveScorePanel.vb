@@ -11,24 +11,18 @@ Partial Public Class LiveScorePanel
 
 	Public Sub ShowScores()
 		If Not _isLoaded Then
-			LoadPage()
+			wbrScores.Navigate(_pageAddress)
 		End If
 		tmrRefresh.Start()
 	End Sub
 
-	Private Sub LoadPage()
-		_secondsElapsed = 0
-		wbrScores.Navigate(_pageAddress)
-	End Sub
-
+	' Reloads the page every ScoreUpdateDelay seconds, held between the two limits, while it shows.
 	Private Sub tmrRefresh_Tick()
-		If Not Visible Then
-			tmrRefresh.Stop()
-			Return
-		End If
+		tmrRefresh.Enabled = Visible
 		_secondsElapsed += 1
 		If _secondsElapsed >= Math.Min(Math.Max(SettingsDefaults.Settings.ScoreUpdateDelay, MinRefreshSeconds), MaxRefreshSeconds) Then
-			LoadPage()
+			_secondsElapsed = 0
+			wbrScores.Navigate(_pageAddress)
 		End If
 	End Sub
 

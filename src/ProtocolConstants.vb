@@ -42,8 +42,8 @@ Public NotInheritable Class ProtocolConstants
 	Public Const StatusFormat = "Last updated {0:T}"
 	Public Const ValidationFormat = "Enter whole seconds from {0} to {1}."
 	Public Const wl = "The file name must not be null."
-	Public Const LoginFailedMessage = "Sign-in failed.", ReloginFailedMessage = "Sign-in with the stored gamertag failed."
-	Public Const EmptyResponseMessage = "The score service sent an empty reply.", SessionRenewFailedMessage = "The session could not be renewed."
-	Public Const CompressFailedMessage = "The request could not be compressed.", DecompressFailedMessage = "The reply could not be read."
+	Public Const LoginFailedMessage = "Sign-in failed.", ReloginFailedMessage = "Sign-in as the stored gamertag failed."
+	Public Const EmptyResponseMessage = "The reply was empty.", SessionRenewFailedMessage = "The session could not be renewed."
+	Public Const CompressFailedMessage = "The request could not be packed.", DecompressFailedMessage = "The reply could not be read."
 
 End Class

@@ -63,8 +63,6 @@ Partial Class SettingsForm
 		Controls.AddRange(New Control() {grpApplication, grpWindowOptions, grpBalloonTipDisplay, btnOK, btnCancel})
 		FormBorderStyle = FormBorderStyle.FixedDialog
 		HelpButton = True
-		MaximizeBox = False
-		MinimizeBox = False
 		Text = "Settings"
 		AddHandler btnOK.Click, AddressOf btnOK_Click
 		ResumeLayout(False)

@@ -32,10 +32,11 @@ Public Class WindowTests
 		WaitFor(Function() Not form.Visible)
 		Field(form, "cmsRestore").PerformClick()
 		WaitFor(Function() form.Visible)
-		form.Bounds = New Rectangle(10, 20, 600, 400)
+		form.Size = New Size(600, 400)
+		Dim bounds As Rectangle = form.Bounds
 		Field(form, "mnuExit").PerformClick()
 		WaitFor(Function() form.IsDisposed)
-		Assert.Equal(New Rectangle(10, 20, 600, 400), New AppSettings().MainWindowBounds)
+		Assert.Equal(bounds, New AppSettings().MainWindowBounds)
 		Assert.Equal("Gamma", CObj(CType(StoreHolder.FileStore.readObject(ScoreCache.CacheFileName), ScoreCache)("C")).TeamName)
 		StopService()
 		form = ShowMainForm()

@@ -107,9 +107,8 @@ Public Class ScoreServer
 
 	' The live scores page: the current match week's games.
 	Private Shared Function Page(ByVal data As XElement) As XElement
-		Return <html><body><table><%= From g In data.<game> Where g.@week = data.@week Let game = ScoreServer.Game(data, g) Select
-										<tr><td><%= game.<home>.@name %></td><td><%= g.@homeScore %> - <%= g.@awayScore %></td><td><%= game.<away>.@name %></td></tr> %>
-				   </table></body></html>
+		Return <html><body><%= From g In data.<game> Where g.@week = data.@week Let game = ScoreServer.Game(data, g)
+								Select <p><%= game.<home>.@name %><%= g.@homeScore %> - <%= g.@awayScore %><%= game.<away>.@name %></p> %></body></html>
 	End Function
 
 End Class

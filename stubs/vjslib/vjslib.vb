@@ -45,9 +45,13 @@ Namespace java.io
 			MyBase.New(message, cause)
 		End Sub
 
-		Friend Shared Function Wraps(ByVal ex As System.Exception) As Boolean
-			Return TypeOf ex Is System.IO.IOException OrElse TypeOf ex Is WebException OrElse TypeOf ex Is InvalidDataException
-		End Function
+		Friend Shared Sub Wrap(ByVal work As Action)
+			Try
+				work()
+			Catch ex As System.Exception When TypeOf ex Is System.IO.IOException OrElse TypeOf ex Is WebException OrElse TypeOf ex Is InvalidDataException
+				Throw New IOException(ex.Message, ex)
+			End Try
+		End Sub
 
 	End Class
 
@@ -61,11 +65,7 @@ Namespace java.io
 
 		' -1 at the end of the stream, which closes it, as Java frees a connection whose reply is read.
 		Public Function read(ByVal b As SByte(), ByVal off As Integer, ByVal len As Integer) As Integer
-			Try
-				read = BaseStream.Read(CType(CObj(b), Byte()), off, len)
-			Catch ex As System.Exception When IOException.Wraps(ex)
-				Throw New IOException(ex.Message, ex)
-			End Try
+			IOException.Wrap(Sub() read = BaseStream.Read(CType(CObj(b), Byte()), off, len))
 			If read = 0 AndAlso len > 0 Then
 				BaseStream.Close()
 				Return -1
@@ -83,19 +83,11 @@ Namespace java.io
 		End Sub
 
 		Public Sub write(ByVal b As SByte(), Optional ByVal off As Integer = 0, Optional ByVal len As Integer = -1)
-			Try
-				BaseStream.Write(CType(CObj(b), Byte()), off, If(len < 0, b.Length, len))
-			Catch ex As System.Exception When IOException.Wraps(ex)
-				Throw New IOException(ex.Message, ex)
-			End Try
+			IOException.Wrap(Sub() BaseStream.Write(CType(CObj(b), Byte()), off, If(len < 0, b.Length, len)))
 		End Sub
 
 		Public Overridable Sub close()
-			Try
-				BaseStream.Close()
-			Catch ex As System.Exception When IOException.Wraps(ex)
-				Throw New IOException(ex.Message, ex)
-			End Try
+			IOException.Wrap(AddressOf BaseStream.Close)
 		End Sub
 
 	End Class
@@ -200,11 +192,7 @@ Namespace java.net
 		End Sub
 
 		Public Function getOutputStream() As java.io.OutputStream
-			Try
-				Return New java.io.OutputStream(_request.GetRequestStream())
-			Catch ex As WebException
-				Throw New java.io.IOException(ex.Message, ex)
-			End Try
+			java.io.IOException.Wrap(Sub() getOutputStream = New java.io.OutputStream(_request.GetRequestStream()))
 		End Function
 
 		Public Function getContentLength() As Integer
@@ -216,21 +204,14 @@ Namespace java.net
 		End Function
 
 		Public Sub disconnect()
-			If _response IsNot Nothing Then
-				_response.Close()
-			End If
 			_request.Abort()
 		End Sub
 
 		Private Function Response() As WebResponse
-			Try
-				If _response Is Nothing Then
-					_response = _request.GetResponse()
-				End If
-				Return _response
-			Catch ex As WebException
-				Throw New java.io.IOException(ex.Message, ex)
-			End Try
+			If _response Is Nothing Then
+				java.io.IOException.Wrap(Sub() _response = _request.GetResponse())
+			End If
+			Return _response
 		End Function
 
 	End Class
