@@ -19,10 +19,6 @@ Partial Public Class FixturesXml
 		Return GUF_ELEMENT_GROUP_FIXTURES
 	End Function
 
-	Protected Overrides Sub WriteBody(ByVal writer As XmlWriter)
-		WriteValues(writer, ProtocolConstants.WeekElement, ScoreValues)
-	End Sub
-
 	Public Overrides Function ParseResponse(ByVal responseXml As String) As StatusResponse
 		Return New FixtureListResponse(responseXml)
 	End Function

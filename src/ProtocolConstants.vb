@@ -26,7 +26,6 @@ Public NotInheritable Class ProtocolConstants
 	Public Const FixturesElement = "fixtures", ResultsElement = "results", TableElement = "table"
 	Public Const ScoresElement = "scores", MatchElement = "match", GameElement = "game"
 	Public Const RowElement = "row", HomeElement = "home", AwayElement = "away"
-	Public Const WeekElement = "week", ColumnElement = "column"
 	Public Const IdAttribute = "id", NameAttribute = "name", ShortNameAttribute = "short"
 	Public Const KickOffAttribute = "kickoff", StatusAttribute = "status"
 	Public Const HomeScoreAttribute = "homeScore", AwayScoreAttribute = "awayScore"

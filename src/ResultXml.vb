@@ -12,10 +12,6 @@ Partial Public Class ResultXml
 		Return _elementName
 	End Function
 
-	Protected Overrides Sub WriteBody(ByVal writer As XmlWriter)
-		WriteValues(writer, ProtocolConstants.WeekElement, ResultValues)
-	End Sub
-
 	Public Overrides Function ParseResponse(ByVal responseXml As String) As StatusResponse
 		Return New ResultsResponse(responseXml)
 	End Function

@@ -12,10 +12,6 @@ Partial Public Class ScoreTableXml
 		Return _elementName
 	End Function
 
-	Protected Overrides Sub WriteBody(ByVal writer As XmlWriter)
-		WriteValues(writer, ProtocolConstants.ColumnElement, Columns)
-	End Sub
-
 	Public Overrides Function ParseResponse(ByVal responseXml As String) As StatusResponse
 		Return New TableResponse(responseXml)
 	End Function

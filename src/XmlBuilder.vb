@@ -16,7 +16,8 @@ Public MustInherit Partial Class XmlBuilder
 
 	Public MustOverride Function GetRootName() As String
 
-	Protected MustOverride Sub WriteBody(ByVal writer As XmlWriter)
+	Protected Overridable Sub WriteBody(ByVal writer As XmlWriter)
+	End Sub
 
 	Public MustOverride Function ParseResponse(ByVal responseXml As String) As StatusResponse
 
@@ -24,14 +25,6 @@ Public MustInherit Partial Class XmlBuilder
 		_writer.WriteStartElement(GetRootName())
 		WriteBody(_writer)
 		_writer.WriteEndElement()
-	End Sub
-
-	Protected Shared Sub WriteValues(ByVal writer As XmlWriter, ByVal name As String, ByVal values As Integer())
-		If values IsNot Nothing Then
-			For Each value As Integer In values
-				writer.WriteElementString(name, XmlConvert.ToString(value))
-			Next
-		End If
 	End Sub
 
 	Public Function getXML() As String

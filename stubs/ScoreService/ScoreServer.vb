@@ -61,7 +61,7 @@ Public Class ScoreServer
 
 	Private Function Answer(ByVal data As XElement, ByVal request As XElement, ByVal clientId As String) As XElement
 		Dim reply As XElement = <response><status>OK</status><%= data.<message> %></response>
-		Dim week As String = If(request.<week>.Value, data.@week)
+		Dim week As String = data.@week
 		Dim games As IEnumerable(Of XElement) = data.<game>
 		If request.Name <> "signin" AndAlso Not _signedIn.Contains(clientId) Then
 			reply.<status>.Value = "SESSION_EXPIRED"
