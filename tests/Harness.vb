@@ -20,7 +20,7 @@ Public Module Harness
 
 	' A restarted stand-in knows no client: the program signs in first, unless keepSession is set.
 	Public Sub StartService(Optional ByVal data As XElement = Nothing, Optional ByVal keepSession As Boolean = False)
-		_server?.Stop()
+		StopService()
 		Call If(data, TestData()).Save(DataFile)
 		_server = New ScoreServer(_port, DataFile)
 		_server.Start()
@@ -29,7 +29,7 @@ Public Module Harness
 	End Sub
 
 	Public Sub StopService()
-		_server.Stop()
+		_server?.Stop()
 	End Sub
 
 	Public Function Field(ByVal owner As Object, ByVal name As String) As Object
