@@ -46,6 +46,7 @@ Public Class ServiceTests
 
 	<Fact>
 	Public Sub StoppedServiceThrowsAfterItsRetries()
+		StartService()
 		StopService()
 		Assert.Throws(Of java.io.IOException)(Function() Send(New FixturesXml()))
 	End Sub
