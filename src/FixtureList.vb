@@ -9,11 +9,9 @@ Public Class FixtureList
 
 	Public Shared Function FromElement(ByVal element As XmlElement) As FixtureList
 		Dim list As New FixtureList()
-		If element IsNot Nothing Then
-			For Each game As XmlElement In element.GetElementsByTagName(ProtocolConstants.GameElement)
-				list.Add(FixtureRecord.FromElement(game))
-			Next
-		End If
+		For Each game As XmlElement In element.GetElementsByTagName(ProtocolConstants.GameElement)
+			list.Add(FixtureRecord.FromElement(game))
+		Next
 		Return list
 	End Function
 

@@ -104,7 +104,7 @@ Partial Public Class FixturesView
 
 	Private Sub ShowGames(ByVal fixtures As FixtureList)
 		_fixtures = fixtures
-		SetHeaders("Home", String.Empty, String.Empty, "Away", "Date", "Status")
+		SetHeaders("Home", "", "", "Away", "Date", "Status")
 		lvwFixtures.Items.Clear()
 		For Each fixture As FixtureRecord In fixtures.GetFixtures()
 			Dim item As New ListViewItem(New String(colStatus.Index) {})

@@ -27,13 +27,11 @@ Public Class KeyedCache
 		Return _scores.size()
 	End Function
 
-	Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
-		Dim items As New List(Of Object)()
+	Public Iterator Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
 		Dim elements As java.util.Enumeration = _scores.elements()
 		While elements.hasMoreElements()
-			items.Add(elements.nextElement())
+			Yield elements.nextElement()
 		End While
-		Return items.GetEnumerator()
 	End Function
 
 End Class

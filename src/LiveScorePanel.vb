@@ -16,7 +16,6 @@ Partial Public Class LiveScorePanel
 		tmrRefresh.Start()
 	End Sub
 
-	' Reloads the page every ScoreUpdateDelay seconds, held between the two limits, while it shows.
 	Private Sub tmrRefresh_Tick()
 		tmrRefresh.Enabled = Visible
 		_secondsElapsed += 1

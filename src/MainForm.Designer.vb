@@ -78,7 +78,6 @@ Partial Class MainForm
 		ClientSize = New Size(640, 480)
 		Controls.AddRange(New Control() {fixturesView, liveScorePanel, btnRefresh, btnTable, btnScores, btnFixtures, picLogo, stsMain, mnuMain})
 		MainMenuStrip = mnuMain
-		Text = "Live Scores"
 		AddHandler Load, AddressOf MainForm_Load
 		AddHandler FormClosing, AddressOf MainForm_FormClosing
 		AddHandler Resize, AddressOf MainForm_Resize

@@ -14,15 +14,13 @@ Public Class ScoreUpdateResponse
 		MyBase.New(responseXml)
 		_scores = New ScoreCache()
 		_scoresElement = GetPayload(ProtocolConstants.ScoresElement)
-		If _scoresElement IsNot Nothing Then
-			For Each element As XmlElement In _scoresElement.GetElementsByTagName(ProtocolConstants.GameElement)
-				Dim game As GameState = GameState.FromElement(element)
-				If game.Changes <> GameState.GameChanges.NoChange Then
-					_scores.Add(game)
-					_hasAlteredScores = True
-				End If
-			Next
-		End If
+		For Each element As XmlElement In _scoresElement.GetElementsByTagName(ProtocolConstants.GameElement)
+			Dim game As GameState = GameState.FromElement(element)
+			If game.Changes <> GameState.GameChanges.NoChange Then
+				_scores.Add(game)
+				_hasAlteredScores = True
+			End If
+		Next
 	End Sub
 
 	Public Function HasAlteredScores() As Boolean

@@ -14,10 +14,7 @@ Public Class ScoresResponse
 	End Sub
 
 	Public Function GetGamertag() As String
-		If _scoresElement Is Nothing OrElse _scoresElement(ProtocolConstants.GamertagElement) Is Nothing Then
-			Return Nothing
-		End If
-		Return _scoresElement(ProtocolConstants.GamertagElement).InnerText
+		Return _scoresElement(ProtocolConstants.GamertagElement)?.InnerText
 	End Function
 
 End Class

@@ -9,7 +9,7 @@ Partial Public Class SettingsForm
 		BalloonOptions()(SettingsDefaults.Settings.BallonScoreDisplayPrefs).Checked = True
 	End Sub
 
-	' The balloon tip choices, in the order of BallonScoreDisplay.
+	' In the order of BallonScoreDisplay.
 	Private Function BalloonOptions() As RadioButton()
 		Return {optBalloonTipDisplayNone, optBalloonTipEndOfPeriodScores, optBalloonTipScoresOnly}
 	End Function

@@ -24,13 +24,12 @@ Public Class StatusResponse
 		_rootElement = _responseDocument.DocumentElement
 		_statusElement = _rootElement(ProtocolConstants.StatusElement)
 		_messageElement = _rootElement(ProtocolConstants.MessageElement)
-		If _statusElement IsNot Nothing Then
-			_responseStatus = _statusElement.InnerText
-		End If
+		_responseStatus = _statusElement?.InnerText
 	End Sub
 
+	' The payload element of that name; an empty one when the reply has none.
 	Protected Function GetPayload(ByVal name As String) As XmlElement
-		Return _rootElement(name)
+		Return If(_rootElement(name), _responseDocument.CreateElement(name))
 	End Function
 
 	Public Function getSystemMessage() As ProgramErrorState

@@ -13,11 +13,9 @@ Public Class TableResponse
 	Public Sub New(ByVal responseXml As String)
 		MyBase.New(responseXml)
 		_tableElement = GetPayload(ProtocolConstants.TableElement)
-		If _tableElement IsNot Nothing Then
-			For Each row As XmlElement In _tableElement.GetElementsByTagName(ProtocolConstants.RowElement)
-				_rows.Add(ScoreHistory.FromElement(row))
-			Next
-		End If
+		For Each row As XmlElement In _tableElement.GetElementsByTagName(ProtocolConstants.RowElement)
+			_rows.Add(ScoreHistory.FromElement(row))
+		Next
 	End Sub
 
 	Public Function GetRows() As ScoreHistory()

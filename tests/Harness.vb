@@ -3,8 +3,7 @@ Imports System.Xml.Linq
 
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' Runs the score service stand-in on a free port with the tests' own data, points the program's
-' RequestSender at it, and reaches the windows' private controls.
+' Runs the score service stand-in on a free port with the tests' own data for the program's RequestSender.
 Public Module Harness
 
 	Public ReadOnly DataFile As String = Path.GetTempFileName()

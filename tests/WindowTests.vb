@@ -4,7 +4,7 @@ Public Class WindowTests
 
 	<Fact>
 	Public Sub SecondStartEndsAtOnce()
-		Dim exe As String = """" & Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.exe") & """"
+		Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.exe")
 		Using first As Process = Process.Start("mono", exe)
 			Threading.Thread.Sleep(3000)
 			Assert.True(Process.Start("mono", exe).WaitForExit(10000))
