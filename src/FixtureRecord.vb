@@ -56,15 +56,13 @@ Public Class FixtureRecord
 		Get
 			Select Case _game.Status
 				Case ProtocolConstants.GameNotStarted
-					_status = _timeFormat.format(_kickOff)
+					Return _timeFormat.format(_kickOff)
 				Case ProtocolConstants.GameHalfTime
-					_status = ProtocolConstants.HalfTimeText
+					Return ProtocolConstants.HalfTimeText
 				Case ProtocolConstants.GameFullTime
-					_status = ProtocolConstants.FullTimeText
-				Case Else
-					_status = String.Format(ProtocolConstants.MinutesFormat, _game.Minutes)
+					Return ProtocolConstants.FullTimeText
 			End Select
-			Return _status
+			Return String.Format(ProtocolConstants.MinutesFormat, _game.Minutes)
 		End Get
 	End Property
 

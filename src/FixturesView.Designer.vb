@@ -20,7 +20,6 @@ Partial Class FixturesView
 		SuspendLayout()
 		lvwFixtures.Columns.AddRange(New ColumnHeader() {colHome, colHomeScore, colAwayScore, colAway, colDate, colStatus})
 		lvwFixtures.Dock = DockStyle.Fill
-		lvwFixtures.FullRowSelect = True
 		lvwFixtures.View = View.Details
 		colHome.Text = "Home"
 		colHome.Width = 170

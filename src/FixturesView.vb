@@ -78,9 +78,8 @@ Partial Public Class FixturesView
 		Dim affectedRows As New java.util.ArrayList()
 		For Each game As GameState In alteredScores
 			Dim item As ListViewItem = lvwFixtures.Items(game.Key)
-			Dim fixture As FixtureRecord = FixtureRecord.GetFixture(game.EntityId)
-			If item IsNot Nothing AndAlso fixture IsNot Nothing Then
-				FillRow(item, fixture)
+			If item IsNot Nothing Then
+				FillRow(item, FixtureRecord.GetFixture(game.EntityId))
 				affectedRows.add(item)
 			End If
 		Next

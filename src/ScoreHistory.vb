@@ -4,7 +4,7 @@ Public Class ScoreHistory
 	''' <summary>
 	''' Shared, so every ScoreHistory instance sees the same cache.
 	''' </summary>
-	Private Shared _history As New KeyedCache()
+	Private Shared _history As KeyedCache
 	Private _teamName As String
 	Private _description As String
 	Private _score As Integer
@@ -16,13 +16,8 @@ Public Class ScoreHistory
 	End Sub
 
 	Public Shared Function FromElement(ByVal element As XmlElement) As ScoreHistory
-		Dim record As ScoreRecord = ScoreRecord.FromElement(element)
-		Dim history As ScoreHistory = _history(record.Key)
-		If history Is Nothing Then
-			history = New ScoreHistory(record)
-			_history.Add(history)
-		End If
-		history._teamName = record.TeamName
+		Dim history As New ScoreHistory(ScoreRecord.FromElement(element))
+		history._teamName = history._record.TeamName
 		history._description = element.GetAttribute(ProtocolConstants.DescriptionAttribute)
 		history._score = ReadNumber(element, ProtocolConstants.PointsAttribute)
 		Return history

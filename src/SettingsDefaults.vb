@@ -61,10 +61,7 @@ Public Class SettingsDefaults
 
 	Public Shared Function ValidateScoreUpdateDelay(ByVal text As String) As String
 		Dim seconds As Integer
-		If Integer.TryParse(text, seconds) AndAlso seconds >= MinScoreUpdateDelay AndAlso seconds <= MaxScoreUpdateDelay Then
-			Return Nothing
-		End If
-		Return validationMessage
+		Return If(Integer.TryParse(text, seconds) AndAlso seconds >= MinScoreUpdateDelay AndAlso seconds <= MaxScoreUpdateDelay, Nothing, validationMessage)
 	End Function
 
 End Class

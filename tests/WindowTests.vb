@@ -45,11 +45,11 @@ Public Class WindowTests
 	End Sub
 
 	<Theory>
-	<InlineData(SettingsDefaults.BallonScoreDisplay.DISPLAY_GOALS, "1", "Beta 2 - 0 Gamma")>
-	<InlineData(SettingsDefaults.BallonScoreDisplay.DISPLAY_END_OF_PERIOD, "1", "")>
-	<InlineData(SettingsDefaults.BallonScoreDisplay.DISPLAY_END_OF_PERIOD, "2", "Beta 2 - 0 Gamma")>
-	<InlineData(SettingsDefaults.BallonScoreDisplay.DISPLAY_NONE, "2", "")>
-	Public Sub RefreshHighlightsChangesAndTellsOfThemAsAsked(ByVal prefs As SettingsDefaults.BallonScoreDisplay, ByVal period As String, ByVal balloon As String)
+	<InlineData(2, "1", "Beta 2 - 0 Gamma")>
+	<InlineData(1, "1", "")>
+	<InlineData(1, "2", "Beta 2 - 0 Gamma")>
+	<InlineData(0, "2", "")>
+	Public Sub RefreshHighlightsChangesAndTellsOfThemAsTheBalloonSettingAsks(ByVal prefs As Integer, ByVal period As String, ByVal balloon As String)
 		SettingsDefaults.Settings.BallonScoreDisplayPrefs = prefs
 		Dim data As XElement = TestData()
 		StartService(data)
