@@ -15,9 +15,7 @@ Partial Public Class FixtureXml
 	Protected Overrides Sub WriteBody(ByVal writer As XmlWriter)
 		If Scores IsNot Nothing Then
 			For Each game As GameState In Scores
-				writer.WriteStartElement(ProtocolConstants.GameElement)
-				writer.WriteAttributeString(ProtocolConstants.IdAttribute, XmlConvert.ToString(game.EntityId))
-				writer.WriteEndElement()
+				WriteGame(writer, game)
 			Next
 		End If
 	End Sub

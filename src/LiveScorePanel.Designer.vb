@@ -11,7 +11,6 @@ Partial Class LiveScorePanel
 	Private Sub InitializeComponent()
 		SuspendLayout()
 		wbrScores.Dock = DockStyle.Fill
-		wbrScores.ScriptErrorsSuppressed = True
 		lblStatus.Dock = DockStyle.Bottom
 		lblStatus.Padding = New Padding(20, 0, 0, 0)
 		picLoading.Bounds = New Rectangle(2, 2, 16, 16)

@@ -51,7 +51,6 @@ Partial Class MainForm
 		cmsExit = New ToolStripMenuItem("E&xit", Nothing, AddressOf ExitProgram)
 		SuspendLayout()
 		mnuMain.Items.AddRange(New ToolStripItem() {mnuFile, mnuView, mnuTools, mnuHelp})
-		mnuRefresh.ShortcutKeys = Keys.F5
 		mnuAlwaysOnTop.CheckOnClick = True
 		picLogo.BorderStyle = BorderStyle.FixedSingle
 		picLogo.Bounds = New Rectangle(8, 30, 40, 40)

@@ -19,13 +19,9 @@ Partial Public Class MatchXml
 	End Function
 
 	Protected Overrides Sub WriteBody(ByVal writer As XmlWriter)
-		writer.WriteAttributeString(ProtocolConstants.IdAttribute, XmlConvert.ToString(MatchId))
 		If Fixtures IsNot Nothing Then
 			For Each fixture As FixtureRecord In Fixtures
-				writer.WriteStartElement(ProtocolConstants.GameElement)
-				writer.WriteAttributeString(ProtocolConstants.IdAttribute, XmlConvert.ToString(fixture.EntityId))
-				writer.WriteAttributeString(ProtocolConstants.StatusAttribute, XmlConvert.ToString(fixture.Game.Status))
-				writer.WriteEndElement()
+				WriteGame(writer, fixture.Game)
 			Next
 		End If
 	End Sub

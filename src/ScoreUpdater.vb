@@ -46,13 +46,11 @@ Public Class ScoreUpdater
 						Case UpdateEvent.UPDATE_ALL_SCORES_EVENT_INDEX
 							UpdateScores(False)
 						Case UpdateEvent.UPDATE_GAMES_EVENT_INDEX
-							If FixtureStore.Fixtures IsNot Nothing Then
-								Dim request As New MatchXml()
-								request.Fixtures = FixtureStore.Fixtures
-								Dim response As FixtureUpdateResponse = Send(request)
-								If response.HasAlteredGames Then
-									_mainForm.ShowFixtures(response.GetMatchWeek())
-								End If
+							Dim request As New MatchXml()
+							request.Fixtures = FixtureStore.Fixtures
+							Dim response As FixtureUpdateResponse = Send(request)
+							If response.HasAlteredGames Then
+								_mainForm.ShowFixtures(response.GetMatchWeek())
 							End If
 						Case UpdateEvent.UPDATE_FIXTURES_EVENT_INDEX
 							Dim response As FixtureListResponse = Send(New FixturesXml())

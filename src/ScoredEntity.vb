@@ -18,7 +18,7 @@ Public MustInherit Class ScoredEntity
 	End Function
 
 	Protected Shared Function ReadNumber(ByVal element As XmlElement, ByVal name As String) As Integer
-		Return XmlConvert.ToInt32(element.GetAttribute(name))
+		Return CInt(element.GetAttribute(name))
 	End Function
 
 End Class

@@ -10,8 +10,7 @@ Public MustInherit Partial Class XmlBuilder
 
 	Protected Sub New()
 		_builder = New StringBuilder()
-		_settings = New XmlWriterSettings()
-		_settings.OmitXmlDeclaration = True
+		_settings = New XmlWriterSettings() With {.OmitXmlDeclaration = True}
 	End Sub
 
 	Public MustOverride Function GetRootName() As String
@@ -20,6 +19,14 @@ Public MustInherit Partial Class XmlBuilder
 	End Sub
 
 	Public MustOverride Function ParseResponse(ByVal responseXml As String) As StatusResponse
+
+	' A game as the request knows it: its id and status.
+	Protected Shared Sub WriteGame(ByVal writer As XmlWriter, ByVal game As GameState)
+		writer.WriteStartElement(ProtocolConstants.GameElement)
+		writer.WriteAttributeString(ProtocolConstants.IdAttribute, CStr(game.EntityId))
+		writer.WriteAttributeString(ProtocolConstants.StatusAttribute, CStr(game.Status))
+		writer.WriteEndElement()
+	End Sub
 
 	Private Sub __n97c95d4a578cda307d3f3237()
 		_writer.WriteStartElement(GetRootName())
