@@ -4,7 +4,7 @@
 Public Class FixtureList
 	Inherits KeyedCache
 
-	Private _fixtureIds As Integer()
+	Private _fixtureIds As Integer() = {}
 
 
 	Public Shared Function FromElement(ByVal element As XmlElement) As FixtureList
@@ -25,9 +25,6 @@ Public Class FixtureList
 	End Sub
 
 	Public Function GetFixtures() As FixtureRecord()
-		If _fixtureIds Is Nothing Then
-			Return New FixtureRecord() {}
-		End If
 		Return Array.ConvertAll(_fixtureIds, Function(id) DirectCast(Me(CStr(id)), FixtureRecord))
 	End Function
 

@@ -91,9 +91,8 @@ Partial Public Class FixturesView
 
 	Private Function SendRequest(ByVal request As XmlBuilder) As StatusResponse
 		Try
-			Dim response As StatusResponse = ScoreUpdater.Send(request)
+			SendRequest = ScoreUpdater.Send(request)
 			pnlMessage.Visible = False
-			Return response
 		Catch ex As java.io.IOException
 			lblMessage.Text = ex.Message
 			pnlMessage.Visible = True

@@ -49,7 +49,7 @@ Partial Public Class MainForm
 	End Sub
 
 	Private Sub ShowView(ByVal item As ToolStripMenuItem, ByVal showScoresPage As Boolean)
-		Text = String.Format(_titleFormat, Application.ProductName, item.Text.Replace("&", String.Empty))
+		Text = String.Format(_titleFormat, Application.ProductName, item.Text.Replace("&", ""))
 		liveScorePanel.Visible = showScoresPage
 		fixturesView.Visible = Not showScoresPage
 	End Sub

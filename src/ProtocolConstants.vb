@@ -12,7 +12,7 @@ Public NotInheritable Class ProtocolConstants
 	Public Const GamertagKey = NameOf(AppSettings.Gamertag)
 
 	Public Const ServiceUrlKey = "ServiceUrl", ScoresPageUrlKey = "ScoresPageUrl"
-	Public Const InstancePortKey = "InstancePort", MutexName = "LiveScores.SingleInstance"
+	Public Const InstancePortKey = "InstancePort", MutexName = "LiveScores"
 	Public Const CacheFileName = "scores.cache"
 
 	Public Const RequestMethod = "POST"

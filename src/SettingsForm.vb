@@ -17,7 +17,6 @@ Partial Public Class SettingsForm
 	Private Sub btnOK_Click()
 		lblValidScoreDelayValue.Text = SettingsDefaults.ValidateScoreUpdateDelay(txtScoreUpdateDelay.Text)
 		If lblValidScoreDelayValue.Text.Length > 0 Then
-			txtScoreUpdateDelay.Focus()
 			Return
 		End If
 		Dim settings As AppSettings = SettingsDefaults.Settings

@@ -19,7 +19,7 @@ Public Class ScoreServer
 	Public Shared Sub Main()
 		Dim port As String = ConfigurationManager.AppSettings("Port")
 		Call New ScoreServer(CInt(port), ConfigurationManager.AppSettings("DataFile")).Start()
-		Console.WriteLine("Score service on port " & port & "; Ctrl+C stops it.")
+		Console.WriteLine("Listening on port " & port)
 		Threading.Thread.Sleep(Threading.Timeout.Infinite)
 	End Sub
 
@@ -80,14 +80,13 @@ Public Class ScoreServer
 			Case "scores"
 				reply.Add(<scores><%= From g In games Where request.<game>.Any(Function(k) k.@id = g.@id) Select Game(data, g) %></scores>)
 			Case "match"
-				' The match week's games whose status differs from the one the request knows.
+				' The match week's games whose status the request does not know.
 				reply.Add(<match><%= From g In games Where g.@week = week AndAlso
 					Not request.<game>.Any(Function(k) k.@id = g.@id AndAlso k.@status = g.@status) Select Game(data, g) %></match>)
 		End Select
 		Return reply
 	End Function
 
-	' A game of the data with its home and away teams.
 	Private Shared Function Game(ByVal data As XElement, ByVal g As XElement) As XElement
 		Game = New XElement(g)
 		For Each side As String In {"home", "away"}
@@ -105,7 +104,7 @@ Public Class ScoreServer
 				   description=<%= String.Join(" ", outcomes.Length, won, drawn, outcomes.Length - won - drawn) %>/>
 	End Function
 
-	' The live scores page: the current match week's games.
+	' The live scores page.
 	Private Shared Function Page(ByVal data As XElement) As XElement
 		Return <html><body><%= From g In data.<game> Where g.@week = data.@week Let game = ScoreServer.Game(data, g)
 								Select <p><%= game.<home>.@name %><%= g.@homeScore %> - <%= g.@awayScore %><%= game.<away>.@name %></p> %></body></html>
