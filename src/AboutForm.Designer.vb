@@ -10,9 +10,7 @@ Partial Class AboutForm
 	Private components As System.ComponentModel.IContainer
 
 	Private Sub InitializeComponent()
-		SuspendLayout()
 		picLogo.Bounds = New Rectangle(12, 12, 64, 64)
-		lblTitle.Font = New Font(Font, FontStyle.Bold)
 		lblTitle.Bounds = New Rectangle(90, 12, 270, 20)
 		lblVersion.Bounds = New Rectangle(90, 36, 270, 20)
 		lblDescription.Bounds = New Rectangle(90, 60, 270, 60)
@@ -23,8 +21,6 @@ Partial Class AboutForm
 		ClientSize = New Size(372, 165)
 		Controls.AddRange(New Control() {picLogo, lblTitle, lblVersion, lblDescription, btnOK})
 		AddHandler Load, AddressOf AboutForm_Load
-		ResumeLayout(False)
-		PerformLayout()
 	End Sub
 
 End Class

@@ -95,7 +95,6 @@ Public NotInheritable Class AppSettings
 	End Property
 
 	<UserScopedSetting()> _
-	<DefaultSettingValue("")> _
 	Public Property Gamertag() As String
 		Get
 			Return CStr(Me(ProtocolConstants.GamertagKey))

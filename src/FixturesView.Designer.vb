@@ -17,7 +17,6 @@ Partial Class FixturesView
 	Private lblMessage As New System.Windows.Forms.Label()
 
 	Private Sub InitializeComponent()
-		SuspendLayout()
 		lvwFixtures.Columns.AddRange(New ColumnHeader() {colHome, colHomeScore, colAwayScore, colAway, colDate, colStatus})
 		lvwFixtures.Dock = DockStyle.Fill
 		lvwFixtures.View = View.Details
@@ -48,7 +47,6 @@ Partial Class FixturesView
 		Controls.Add(pnlMessage)
 		Size = New Size(640, 380)
 		AddHandler bgwUpdate.DoWork, AddressOf bgwUpdate_DoWork
-		ResumeLayout(False)
 	End Sub
 
 End Class

@@ -9,7 +9,6 @@ Partial Class LiveScorePanel
 	Private components As System.ComponentModel.IContainer
 
 	Private Sub InitializeComponent()
-		SuspendLayout()
 		wbrScores.Dock = DockStyle.Fill
 		lblStatus.Dock = DockStyle.Bottom
 		lblStatus.Padding = New Padding(20, 0, 0, 0)
@@ -22,7 +21,6 @@ Partial Class LiveScorePanel
 		AddHandler wbrScores.Navigating, AddressOf wbrScores_Navigating
 		AddHandler wbrScores.DocumentCompleted, AddressOf wbrScores_DocumentCompleted
 		AddHandler tmrRefresh.Tick, AddressOf tmrRefresh_Tick
-		ResumeLayout(False)
 	End Sub
 
 End Class

@@ -49,7 +49,6 @@ Partial Class MainForm
 		mnuHelp = New ToolStripMenuItem("&Help", Nothing, mnuAbout)
 		cmsRestore = New ToolStripMenuItem("&Restore", Nothing, AddressOf RestoreWindow)
 		cmsExit = New ToolStripMenuItem("E&xit", Nothing, AddressOf ExitProgram)
-		SuspendLayout()
 		mnuMain.Items.AddRange(New ToolStripItem() {mnuFile, mnuView, mnuTools, mnuHelp})
 		mnuAlwaysOnTop.CheckOnClick = True
 		picLogo.BorderStyle = BorderStyle.FixedSingle
@@ -87,8 +86,6 @@ Partial Class MainForm
 		AddHandler mnuAlwaysOnTop.CheckedChanged, AddressOf mnuAlwaysOnTop_CheckedChanged
 		AddHandler tmrUpdate.Tick, AddressOf tmrUpdate_Tick
 		AddHandler nicTray.DoubleClick, AddressOf RestoreWindow
-		ResumeLayout(False)
-		PerformLayout()
 	End Sub
 
 End Class

@@ -42,7 +42,7 @@ Public NotInheritable Class ProtocolConstants
 	Public Const ValidationFormat = "Enter whole seconds from {0} to {1}."
 	Public Const wl = "The file name must not be null."
 	Public Const LoginFailedMessage = "Sign-in failed.", ReloginFailedMessage = "Sign-in as the stored gamertag failed."
-	Public Const EmptyResponseMessage = "The reply was empty.", SessionRenewFailedMessage = "The session could not be renewed."
-	Public Const CompressFailedMessage = "The request could not be packed.", DecompressFailedMessage = "The reply could not be read."
+	Public Const EmptyResponseMessage = "The reply was empty.", SessionRenewFailedMessage = "The session was not renewed."
+	Public Const CompressFailedMessage = "The request was not packed.", DecompressFailedMessage = "The reply was not read."
 
 End Class

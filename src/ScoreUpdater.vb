@@ -62,7 +62,6 @@ Public Class ScoreUpdater
 					_mainForm.ShowStatus(ex.Message)
 				End Try
 			Catch ex As InvalidOperationException
-				' The main window has closed.
 				Exit Do
 			End Try
 		Loop

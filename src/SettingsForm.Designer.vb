@@ -20,7 +20,6 @@ Partial Class SettingsForm
 	Private grpApplication As New System.Windows.Forms.GroupBox()
 
 	Private Sub InitializeComponent()
-		SuspendLayout()
 		grpApplication.Controls.AddRange(New Control() {lblScoreUpdateDelay, txtScoreUpdateDelay, lblValidScoreDelayValue, chkDisplayTrayIcon})
 		grpApplication.Bounds = New Rectangle(12, 12, 340, 110)
 		grpApplication.Text = "Application"
@@ -28,7 +27,6 @@ Partial Class SettingsForm
 		lblScoreUpdateDelay.Text = "Seconds between score updates:"
 		txtScoreUpdateDelay.DataBindings.Add("Text", prefsBindingSource, "ScoreUpdateDelay", False, DataSourceUpdateMode.Never)
 		txtScoreUpdateDelay.Bounds = New Rectangle(220, 22, 60, 20)
-		lblValidScoreDelayValue.ForeColor = Color.Red
 		lblValidScoreDelayValue.Bounds = New Rectangle(10, 48, 320, 30)
 		chkDisplayTrayIcon.DataBindings.Add("Checked", prefsBindingSource, "DisplayTrayIcon", False, DataSourceUpdateMode.Never)
 		chkDisplayTrayIcon.Bounds = New Rectangle(10, 80, 300, 24)
@@ -65,7 +63,6 @@ Partial Class SettingsForm
 		HelpButton = True
 		Text = "Settings"
 		AddHandler btnOK.Click, AddressOf btnOK_Click
-		ResumeLayout(False)
 	End Sub
 
 End Class

@@ -39,7 +39,6 @@ Public Module Harness
 		owner.GetType().GetField(name, BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(owner, value)
 	End Sub
 
-	' The main window as Sub Main shows it.
 	Public Function ShowMainForm() As MainForm
 		AppInstance.ShutdownEvent = New Threading.ManualResetEvent(False)
 		ShowMainForm = New MainForm()

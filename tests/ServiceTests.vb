@@ -8,7 +8,7 @@ Public Class ServiceTests
 
 	<Fact>
 	Public Sub SignInStoresTheGamertagReusesItAndSignsInAgainWhenExpired()
-		SettingsDefaults.SetGamertag(String.Empty)
+		SettingsDefaults.SetGamertag("")
 		StartService()
 		Send(New FixturesXml())
 		Dim gamertag As String = SettingsDefaults.GetGamertag()

@@ -1,6 +1,5 @@
-' Stand-in for Microsoft's J# class library: the java.* and com.ms.vjsharp.lang members that the
-' program calls, with J#'s signatures, doing the work on .NET. Java streams read and write .NET
-' streams, and .NET's I/O, network and bad-data errors come out as java.io.IOException.
+' Stand-in for Microsoft's J# class library: the java.* and com.ms.vjsharp.lang members the program
+' calls, with J#'s signatures, on .NET; .NET's I/O and network errors come out as java.io.IOException.
 Imports System.IO
 Imports System.IO.Compression
 Imports System.Net
@@ -63,7 +62,7 @@ Namespace java.io
 			BaseStream = stream
 		End Sub
 
-		' -1 at the end of the stream, which closes it, as Java frees a connection whose reply is read.
+		' -1 at the end, which closes the stream and so frees its connection, as in Java.
 		Public Function read(ByVal b As SByte(), ByVal off As Integer, ByVal len As Integer) As Integer
 			IOException.Wrap(Sub() read = BaseStream.Read(CType(CObj(b), Byte()), off, len))
 			If read = 0 AndAlso len > 0 Then
