@@ -42,7 +42,9 @@ Public Class ScoreUpdater
 				Try
 					Select Case index
 						Case UpdateEvent.UPDATE_ACTIVE_GAME_SCORES_EVENT_INDEX
-							UpdateScores(True)
+							' Every LongDelay-th update asks for every game's score.
+							_updateCount += 1
+							UpdateScores(_updateCount Mod LongDelay <> 0)
 						Case UpdateEvent.UPDATE_ALL_SCORES_EVENT_INDEX
 							UpdateScores(False)
 						Case UpdateEvent.UPDATE_GAMES_EVENT_INDEX
