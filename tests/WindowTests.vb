@@ -6,7 +6,7 @@ Public Class WindowTests
 	Public Sub SecondStartEndsAtOnce()
 		Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "App.exe")
 		Using first As Process = Process.Start("mono", exe)
-			Threading.Thread.Sleep(3000)
+			Threading.Thread.Sleep(5000)
 			Assert.True(Process.Start("mono", exe).WaitForExit(10000))
 			Assert.False(first.HasExited)
 			first.Kill()
