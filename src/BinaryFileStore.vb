@@ -81,14 +81,14 @@ Partial Public Class BinaryFileStore
 				serialStream = New DeflateStream(serialStream, CompressionMode.Compress)
 			End If
 
-			' Serialisation and I/O errors end the write without reaching the caller, and a partly
-			' written file can be left behind.
+			' Serialisation and I/O errors reach the caller, and a partly written file can be left.
 			Try
 				'First attempt to serialise the specified data into the specified file
 				serialiser.Serialize(serialStream, o)
 
 			Catch ex As System.Runtime.Serialization.SerializationException
 				'Nothing can be done with this exception
+				Throw
 
 			Finally
 				'Make sure that the file stream is closed
@@ -96,7 +96,7 @@ Partial Public Class BinaryFileStore
 			End Try
 
 		Catch ex As IOException
-
+			Throw
 		End Try
 
 	End Sub

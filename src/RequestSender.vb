@@ -100,6 +100,7 @@ Public Class RequestSender
         Try
 
             Dim conn As HttpURLConnection = OpenConnection()
+            connection = conn
 
             Dim output As New BufferedOutputStream(conn.getOutputStream())
             '
@@ -129,6 +130,7 @@ Public Class RequestSender
                 received.write(buffer, 0, bytesRead)
                 bytesRead = input.read(buffer, 0, buffer.Length)
             End While
+            conn.disconnect()
 
             Dim responseXml As String = Decompress(received.toByteArray())
 

@@ -8,6 +8,8 @@ Public Class StoreAndSettingsTests
 		Assert.NotEqual(0, File.ReadAllBytes(Path.Combine(Path.GetTempPath(), "store-test"))(0))
 		Assert.Null(store.readObject("no-such-file"))
 		Assert.Throws(Of java.lang.IllegalArgumentException)(Sub() store.writeObject(Nothing, "x"))
+		Assert.Throws(Of Runtime.Serialization.SerializationException)(Sub() store.writeObject("store-test", store))
+		Assert.Throws(Of DirectoryNotFoundException)(Sub() store.writeObject("no-dir/x", "x"))
 	End Sub
 
 	<Fact>

@@ -62,13 +62,9 @@ Namespace java.io
 			BaseStream = stream
 		End Sub
 
-		' -1 at the end, which closes the stream and so frees its connection, as in Java.
 		Public Function read(ByVal b As SByte(), ByVal off As Integer, ByVal len As Integer) As Integer
 			IOException.Wrap(Sub() read = BaseStream.Read(CType(CObj(b), Byte()), off, len))
-			If read = 0 AndAlso len > 0 Then
-				BaseStream.Close()
-				Return -1
-			End If
+			If read = 0 AndAlso len > 0 Then Return -1
 		End Function
 
 	End Class
