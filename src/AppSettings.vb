@@ -19,10 +19,10 @@ Public NotInheritable Class AppSettings
 	Public Property ScoreUpdateDelay() As Integer
 		Get
 			' The indexer returns Object, so Option Strict On requires an explicit CInt.
-			Return CInt(Me(ProtocolConstants.wn))
+			Return CInt(Me(NameOf(ScoreUpdateDelay)))
 		End Get
 		Set(ByVal value As Integer)
-			Me(ProtocolConstants.wp) = value
+			Me(NameOf(ScoreUpdateDelay)) = value
 		End Set
 	End Property
 
@@ -30,10 +30,10 @@ Public NotInheritable Class AppSettings
 	<DefaultSettingValue("True")> _
 	Public Property UpgradeSettings() As Boolean
 		Get
-			Return CBool(Me(ProtocolConstants.wr))
+			Return CBool(Me(NameOf(UpgradeSettings)))
 		End Get
 		Set(ByVal value As Boolean)
-			Me(ProtocolConstants.wt) = value
+			Me(NameOf(UpgradeSettings)) = value
 		End Set
 	End Property
 
@@ -41,10 +41,10 @@ Public NotInheritable Class AppSettings
 	<UserScopedSetting()> _
 	Public Property DisplayTrayIcon() As Boolean
 		Get
-			Return CBool(Me(ProtocolConstants.wv))
+			Return CBool(Me(NameOf(DisplayTrayIcon)))
 		End Get
 		Set(ByVal value As Boolean)
-			Me(ProtocolConstants.wx) = value
+			Me(NameOf(DisplayTrayIcon)) = value
 		End Set
 	End Property
 
@@ -52,10 +52,10 @@ Public NotInheritable Class AppSettings
 	<DefaultSettingValue("True")> _
 	Public Property MinimiseToSysTray() As Boolean
 		Get
-			Return CBool(Me(ProtocolConstants.wz))
+			Return CBool(Me(NameOf(MinimiseToSysTray)))
 		End Get
 		Set(ByVal value As Boolean)
-			Me(ProtocolConstants.xb) = value
+			Me(NameOf(MinimiseToSysTray)) = value
 		End Set
 	End Property
 
@@ -65,10 +65,10 @@ Public NotInheritable Class AppSettings
 		Get
 			' CType to the enum accepts any integer, so an out-of-range stored value passes
 			' through unchanged.
-			Return CType(Me(ProtocolConstants.xd), SettingsDefaults.BallonScoreDisplay)
+			Return CType(Me(NameOf(BallonScoreDisplayPrefs)), SettingsDefaults.BallonScoreDisplay)
 		End Get
 		Set(ByVal value As SettingsDefaults.BallonScoreDisplay)
-			Me(ProtocolConstants.xf) = value
+			Me(NameOf(BallonScoreDisplayPrefs)) = value
 		End Set
 	End Property
 
@@ -76,10 +76,10 @@ Public NotInheritable Class AppSettings
 	<UserScopedSetting()> _
 	Public Property AlwaysOnTop() As Boolean
 		Get
-			Return CBool(Me(ProtocolConstants.xh))
+			Return CBool(Me(NameOf(AlwaysOnTop)))
 		End Get
 		Set(ByVal value As Boolean)
-			Me(ProtocolConstants.xj) = value
+			Me(NameOf(AlwaysOnTop)) = value
 		End Set
 	End Property
 
@@ -87,20 +87,20 @@ Public NotInheritable Class AppSettings
 	<UserScopedSetting()> _
 	Public Property MainWindowBounds() As Rectangle
 		Get
-			Return CType(Me(ProtocolConstants.xl), Rectangle)
+			Return CType(Me(NameOf(MainWindowBounds)), Rectangle)
 		End Get
 		Set(ByVal value As Rectangle)
-			Me(ProtocolConstants.xn) = value
+			Me(NameOf(MainWindowBounds)) = value
 		End Set
 	End Property
 
 	<UserScopedSetting()> _
 	Public Property Gamertag() As String
 		Get
-			Return CStr(Me(ProtocolConstants.GamertagKey))
+			Return CStr(Me(NameOf(Gamertag)))
 		End Get
 		Set(ByVal value As String)
-			Me(ProtocolConstants.GamertagKey) = value
+			Me(NameOf(Gamertag)) = value
 		End Set
 	End Property
 

@@ -1,16 +1,6 @@
 ' The names and texts of the score service's protocol, the settings and the program's messages.
 Public NotInheritable Class ProtocolConstants
 
-	' Settings keys: each AppSettings property reads and writes the setting of its own name.
-	Public Const wn = NameOf(AppSettings.ScoreUpdateDelay), wp = wn
-	Public Const wr = NameOf(AppSettings.UpgradeSettings), wt = wr
-	Public Const wv = NameOf(AppSettings.DisplayTrayIcon), wx = wv
-	Public Const wz = NameOf(AppSettings.MinimiseToSysTray), xb = wz
-	Public Const xd = NameOf(AppSettings.BallonScoreDisplayPrefs), xf = xd
-	Public Const xh = NameOf(AppSettings.AlwaysOnTop), xj = xh
-	Public Const xl = NameOf(AppSettings.MainWindowBounds), xn = xl
-	Public Const GamertagKey = NameOf(AppSettings.Gamertag)
-
 	Public Const ServiceUrlKey = "ServiceUrl", ScoresPageUrlKey = "ScoresPageUrl"
 	Public Const InstancePortKey = "InstancePort", MutexName = "LiveScores"
 	Public Const CacheFileName = "scores.cache"
