@@ -46,7 +46,7 @@ Partial Public Class BinaryFileStore
 		_resolvedCompressedSerialization = _compressedSerialization
 	End Sub
 
-	Private Function ala() As String
+	Private Function BaseFileDirectory() As String
 		Return _baseFileDirectory
 	End Function
 
@@ -60,11 +60,11 @@ Partial Public Class BinaryFileStore
 		' Checked before Path.Combine, so a null name raises the Java IllegalArgumentException and
 		' not ArgumentNullException.
 		If fileName Is Nothing Then
-			Throw New java.lang.IllegalArgumentException(ProtocolConstants.wl)
+			Throw New java.lang.IllegalArgumentException(ProtocolConstants.NullFileNameMessage)
 		End If
 
 		'Get the combined value of the new value
-		Dim combinedPath As String = Path.Combine(ala(), fileName)
+		Dim combinedPath As String = Path.Combine(BaseFileDirectory(), fileName)
 		Dim serialStream As Stream
 
 		'Try to write to a file
@@ -108,7 +108,7 @@ Partial Public Class BinaryFileStore
 
 		'Get the combined value of the file name/relative (to the base directory)
 		'path and name
-		Dim combinedPath As String = Path.Combine(ala(), fileName)
+		Dim combinedPath As String = Path.Combine(BaseFileDirectory(), fileName)
 		Dim serialStream As Stream
 		Dim serialisedObject As Object
 

@@ -10,7 +10,7 @@ Public NotInheritable Class ProtocolConstants
 	Public Const ContentTypeValue = "application/x-deflate-xml"
 	Public Const StatusOk = "OK", StatusSessionExpired = "SESSION_EXPIRED"
 
-	Public Const ez = "request", StatusElement = "status", MessageElement = "message"
+	Public Const RequestElement = "request", StatusElement = "status", MessageElement = "message"
 	Public Const TitleAttribute = "title", ActionAttribute = "action"
 	Public Const SignInElement = "signin", GamertagElement = "gamertag"
 	Public Const FixturesElement = "fixtures", ResultsElement = "results", TableElement = "table"
@@ -30,7 +30,7 @@ Public NotInheritable Class ProtocolConstants
 	Public Const LoadingText = "Loading...", PageLoadedFormat = "Loaded at {0:T}"
 	Public Const StatusFormat = "Last updated {0:T}"
 	Public Const ValidationFormat = "Enter whole seconds from {0} to {1}."
-	Public Const wl = "The file name must not be null."
+	Public Const NullFileNameMessage = "The file name must not be null."
 	Public Const LoginFailedMessage = "Sign-in failed.", ReloginFailedMessage = "Sign-in as the stored gamertag failed."
 	Public Const EmptyResponseMessage = "The reply was empty.", SessionRenewFailedMessage = "The session was not renewed."
 	Public Const CompressFailedMessage = "The request was not packed.", DecompressFailedMessage = "The reply was not read."

@@ -28,7 +28,7 @@ Public MustInherit Partial Class XmlBuilder
 		writer.WriteEndElement()
 	End Sub
 
-	Private Sub __n97c95d4a578cda307d3f3237()
+	Private Sub WriteRootElement()
 		_writer.WriteStartElement(GetRootName())
 		WriteBody(_writer)
 		_writer.WriteEndElement()
@@ -38,8 +38,8 @@ Public MustInherit Partial Class XmlBuilder
 		_writer = XmlWriter.Create(_builder, _settings)
 		' Clears output from the previous call, because the same builder is reused.
 		_builder.Remove(0, _builder.Length)
-		_writer.WriteStartElement(ProtocolConstants.ez)
-		__n97c95d4a578cda307d3f3237()
+		_writer.WriteStartElement(ProtocolConstants.RequestElement)
+		WriteRootElement()
 		_writer.WriteEndElement()
 		' Close flushes pending output, so ToString has to come after it.
 		_writer.Close()
