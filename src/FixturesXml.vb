@@ -8,7 +8,7 @@ Partial Public Class FixturesXml
 	Inherits XmlBuilder
 
 
-	Private Shared ReadOnly GUF_ELEMENT_GROUP_FIXTURES As String = ProtocolConstants.FixturesElement
+	Private Shared ReadOnly _elementName As String = ProtocolConstants.FixturesElement
 
 	''' <summary>
 	''' Public field that stays Nothing until a caller fills it.
@@ -16,7 +16,7 @@ Partial Public Class FixturesXml
 	Public ScoreValues As Integer()
 
 	Public Overrides Function GetRootName() As String
-		Return GUF_ELEMENT_GROUP_FIXTURES
+		Return _elementName
 	End Function
 
 	Public Overrides Function ParseResponse(ByVal responseXml As String) As StatusResponse

@@ -8,24 +8,24 @@ Partial Public Class ScoreXml
 	''' <summary>
 	''' Shared ReadOnly, so the value is fixed once for all instances.
 	''' </summary>
-	Private Shared ReadOnly PMWS_ELEMENT_SCORES As String = ProtocolConstants.SignInElement
-	Private Shared ReadOnly PMWS_ELEMENT_SCORE As String = ProtocolConstants.GamertagElement
-	Private _scoreText As String
+	Private Shared ReadOnly _elementName As String = ProtocolConstants.SignInElement
+	Private Shared ReadOnly _gamertagElementName As String = ProtocolConstants.GamertagElement
+	Private _gamertag As String
 
 	Public Sub New()
 	End Sub
 
 	Public Sub New(ByVal gamertag As String)
-		_scoreText = gamertag
+		_gamertag = gamertag
 	End Sub
 
 	Public Overrides Function GetRootName() As String
-		Return PMWS_ELEMENT_SCORES
+		Return _elementName
 	End Function
 
 	Protected Overrides Sub WriteBody(ByVal writer As XmlWriter)
-		If _scoreText IsNot Nothing Then
-			writer.WriteElementString(PMWS_ELEMENT_SCORE, _scoreText)
+		If _gamertag IsNot Nothing Then
+			writer.WriteElementString(_gamertagElementName, _gamertag)
 		End If
 	End Sub
 
