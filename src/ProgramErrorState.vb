@@ -5,9 +5,9 @@ Option Strict On
 Public Class ProgramErrorState
 
 	Private _message As String
-	Private _details As String
+	Private _title As String
 	Private _errorCode As Integer
-	Private _severity As Integer
+	Private _action As Integer
 
 	''' <summary>Enumeration determining what the application should do if a critical error
 	''' occurs.</summary>
@@ -19,10 +19,10 @@ Public Class ProgramErrorState
 		HALT_PROGRAM = 1
 	End Enum
 
-	Public Sub New(ByVal message As String, ByVal details As String, ByVal action As ErrorAction)
+	Public Sub New(ByVal message As String, ByVal title As String, ByVal action As ErrorAction)
 		_message = message
-		_details = details
-		_severity = action
+		_title = title
+		_action = action
 	End Sub
 
 	Public Function GetMessage() As String
@@ -30,11 +30,11 @@ Public Class ProgramErrorState
 	End Function
 
 	Public Function GetTitle() As String
-		Return _details
+		Return _title
 	End Function
 
 	Public Function GetAction() As ErrorAction
-		Return CType(_severity, ErrorAction)
+		Return CType(_action, ErrorAction)
 	End Function
 
 End Class
