@@ -39,9 +39,7 @@ Public Class RequestSender
 
     Private Function OpenConnection() As HttpURLConnection
 
-        Dim conn As HttpURLConnection = Nothing
-
-        conn = serviceUrl.openConnection()
+        Dim conn As HttpURLConnection = serviceUrl.openConnection()
 
         conn.setUseCaches(False)
         conn.setAllowUserInteraction(False)
@@ -183,7 +181,7 @@ Public Class RequestSender
 
             ' Action 1 ends the whole process with exit code 0, after the user has closed the
             ' notice.
-            If message.GetAction() = 1 Then
+            If message.GetAction() = ProgramErrorState.ErrorAction.HALT_PROGRAM Then
                 System.Environment.Exit(0)
             End If
 
@@ -283,9 +281,9 @@ Public Class RequestSender
 
         ' These sizes are only starting guesses because the streams grow as needed. For example,
         ' 200 compressed bytes give an 800-byte starting output and a 2000-byte read buffer.
-        Dim output As New ByteArrayOutputStream((response.Length * 4))
+        Dim output As New ByteArrayOutputStream(response.Length * 4)
 
-        Dim bufferSize As Integer = (response.Length * 10)
+        Dim bufferSize As Integer = response.Length * 10
 
         Dim buffer As SByte() = New SByte(bufferSize - 1) {}
 
