@@ -110,7 +110,6 @@ Partial Public Class BinaryFileStore
 		'path and name
 		Dim combinedPath As String = Path.Combine(BaseFileDirectory(), fileName)
 		Dim serialStream As Stream
-		Dim serialisedObject As Object
 
 		' A missing file, undecodable compressed data or a failed deserialisation all give
 		' Nothing; other I/O errors, such as a missing directory, still propagate.
@@ -124,8 +123,7 @@ Partial Public Class BinaryFileStore
 			End If
 
 			Try
-				serialisedObject = serialiser.Deserialize(serialStream)
-				Return serialisedObject
+				Return serialiser.Deserialize(serialStream)
 
 			Catch ex As System.Runtime.Serialization.SerializationException
 				Return Nothing
