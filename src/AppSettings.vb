@@ -15,7 +15,7 @@ Public NotInheritable Class AppSettings
 	''' parse as the property type.
 	''' </summary>
 	<UserScopedSetting()> _
-	<DefaultSettingValue("30")> _
+	<DefaultSettingValue(SettingsDefaults.ScoreUpdateDelayDefault)> _
 	Public Property ScoreUpdateDelay() As Integer
 		Get
 			' The indexer returns Object, so Option Strict On requires an explicit CInt.
@@ -27,7 +27,7 @@ Public NotInheritable Class AppSettings
 	End Property
 
 	<UserScopedSetting()> _
-	<DefaultSettingValue("True")> _
+	<DefaultSettingValue(SettingsDefaults.UpgradeSettingsDefault)> _
 	Public Property UpgradeSettings() As Boolean
 		Get
 			Return CBool(Me(NameOf(UpgradeSettings)))
@@ -37,7 +37,7 @@ Public NotInheritable Class AppSettings
 		End Set
 	End Property
 
-	<DefaultSettingValue("True")> _
+	<DefaultSettingValue(SettingsDefaults.DisplayTrayIconDefault)> _
 	<UserScopedSetting()> _
 	Public Property DisplayTrayIcon() As Boolean
 		Get
@@ -60,7 +60,7 @@ Public NotInheritable Class AppSettings
 	End Property
 
 	<UserScopedSetting()> _
-	<DefaultSettingValue("1")> _
+	<DefaultSettingValue(SettingsDefaults.BallonScoreDisplayDefault)> _
 	Public Property BallonScoreDisplayPrefs() As SettingsDefaults.BallonScoreDisplay
 		Get
 			' CType to the enum accepts any integer, so an out-of-range stored value passes
@@ -72,7 +72,7 @@ Public NotInheritable Class AppSettings
 		End Set
 	End Property
 
-	<DefaultSettingValue("False")> _
+	<DefaultSettingValue(SettingsDefaults.AlwaysOnTopDefault)> _
 	<UserScopedSetting()> _
 	Public Property AlwaysOnTop() As Boolean
 		Get
